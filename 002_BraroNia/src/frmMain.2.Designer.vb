@@ -1,0 +1,56 @@
+Partial Class frmMain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents tmrDateTime As System.Windows.Forms.Timer
+    Friend WithEvents COMPort As System.IO.Ports.SerialPort
+    Friend WithEvents mnuMenu_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Setting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Setting_SaveSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Setting_LoadSetting As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Setting_DefaultSettingSW As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Setting_DefaultSettingHW As ToolStripMenuItem
+    Friend WithEvents mnuMenu_Language As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Language_EN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Language_CZ As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Units As ToolStripMenuItem
+    Friend WithEvents mnuMenu_Units_Metric As ToolStripMenuItem
+    Friend WithEvents mnuMenu_Units_Imperial As ToolStripMenuItem
+    Friend WithEvents mnuMenu_Ramp As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Log As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Help As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Update As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_About As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents dlgOpenFile As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents dlgSaveFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents sbarStatusInfo_DateTime As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarStatusInfo_COMPort As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarStatusInfo_SerialNumber As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarStatusInfo_Firmware As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarStatusInfo_Information As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents sbarStatusInfo_RampTimer As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents niNotifyIcon As System.Windows.Forms.NotifyIcon
+    Friend WithEvents mnuMenuContext As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuMenuContext_ModeSignal As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenuContext_ModeSpeed As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenuContext_ModeCurrentDC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenuContext_Separator As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuMenuContext_RampSetup As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenuContext_SignalOverview As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenuContext_Exit As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Window As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Window_Size_1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Window_Size_2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuMenu_Window_Size_3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tabHardwareMode As TabControl
+    Friend WithEvents tabHardwareMode_Signal As TabPage
+    Friend WithEvents tabHardwareMode_Speed As TabPage
+    Friend WithEvents tabHardwareMode_CurrentDC As TabPage
+    Friend WithEvents pboxHardwareMode As PictureBox
+    Friend WithEvents tabSignalOverview As TabPage
+    Friend WithEvents tabSensor As TabPage
+    Friend WithEvents tmrRampConfiguration As Timer
+    Friend WithEvents mnuMenuContext_Sensor As ToolStripMenuItem
+    Friend WithEvents tabHardwareMode_Current As TabPage
+    Friend WithEvents mnuMenu As System.Windows.Forms.MenuStrip
+End Class
