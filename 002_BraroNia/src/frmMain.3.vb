@@ -329,7 +329,7 @@ Partial Public Class frmMain
     ''' Counts acceleration ticks and shows the count. The timer stops when the counter reaches
     ''' genHardwareRampTime.
     ''' </summary>
-    Private Sub tmrSpeedAcceleration_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tmrSpeedAcceleration_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSpeedAcceleration.Tick
 
         iSpeed_RampTime_Exponential += 1
         lblModeSpeedValue_RampTimeActual.Text = CStr(iSpeed_RampTime_Exponential)

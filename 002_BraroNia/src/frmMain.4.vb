@@ -94,13 +94,13 @@ Partial Public Class frmMain
         prSendData("EE")
 
     End Sub
-    Private Sub mnuMenu_Setting_DefaultFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenu_Setting_DefaultFiles_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Setting_DefaultFiles.Click
 
         prLogging(fnDT() & resLanguageResource.LogFile_menu_Setting_DefaultFile)
 
         frmConfiguration.ShowDialog()
     End Sub
-    Private Sub mnuMenu_Setting_Administration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenu_Setting_Administration_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Setting_Administration.Click
 
         prLogging(fnDT() & resLanguageResource.LogFile_menu_Setting_Administration)
 
@@ -143,7 +143,7 @@ Partial Public Class frmMain
         ' This runs after prLanguage so the list is rebuilt with the new language already set.
         prSensor_ListView_Show()
     End Sub
-    Private Sub mnuMenu_Language_DE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenu_Language_DE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Language_DE.Click
 
         prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_EN)
 
@@ -152,12 +152,12 @@ Partial Public Class frmMain
         mnuMenu_Language_DE.Image = My.Resources.Resources.checkmark
         mnuMenu_Language_ES.Image = Nothing
 
-        strLanguage = "CZ"
+        strLanguage = "DE"
 
         prLanguage(strLanguage)
         prSensor_ListView_Show()
     End Sub
-    Private Sub mnuMenu_Language_ES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenu_Language_ES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Language_ES.Click
 
         prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_EN)
 
@@ -461,7 +461,7 @@ Partial Public Class frmMain
     Private Sub mnuMenuContext_ModeCurrentDC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_ModeCurrentDC.Click
         tabHardwareMode.SelectedTab = tabHardwareMode_CurrentDC
     End Sub
-    Private Sub mnuMenuContext_ModeCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenuContext_ModeCurrent_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_ModeCurrent.Click
         tabHardwareMode.SelectedTab = tabHardwareMode_Current
     End Sub
     Private Sub mnuMenuContext_SignalShow_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_SignalOverview.Click
@@ -470,10 +470,10 @@ Partial Public Class frmMain
     Private Sub mnuMenuContext_Sensor_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_Sensor.Click
         tabHardwareMode.SelectedTab = tabSensor
     End Sub
-    Private Sub mnuMenuContext_VibrationCalculator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenuContext_VibrationCalculator_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_VibrationCalculator.Click
         tabHardwareMode.SelectedTab = tabVibrationCalculator
     End Sub
-    Private Sub mnuMenuContext_Hardware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenuContext_Hardware_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_Hardware.Click
         tabHardwareMode.SelectedTab = tabHardware
     End Sub
     Private Sub mnuMenuContext_RampSetup_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_RampSetup.Click
@@ -483,7 +483,7 @@ Partial Public Class frmMain
         '- show/hide setup window
         mnuMenu_Ramp_Click(mnuMenu_Ramp, System.EventArgs.Empty)
     End Sub
-    Private Sub mnuMenuContext_RampOverview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub mnuMenuContext_RampOverview_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_RampOverview.Click
         tabHardwareMode.SelectedTab = tabRampOverview
     End Sub
     Private Sub mnuMenuContext_Exit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenuContext_Exit.Click

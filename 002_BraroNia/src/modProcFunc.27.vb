@@ -211,8 +211,8 @@ Partial Module modProcFunc
                 If tType.Contains("CheckBox") Then
                     ' Checked converts to -1 when True, so Math.Abs stores 1 for checked and 0 for
                     ' unchecked.
-                    If tSender.EndsWith("Configuration") Then My.Settings.cnstApplication_Default_Configuration = Math.Abs(chkboxConfiguration_DefaultFileConfiguration.Checked)
-                    If tSender.EndsWith("Sensor") Then My.Settings.cnstApplication_Default_Sensor = Math.Abs(chkboxConfiguration_DefaultFileSensor.Checked)
+                    If tSender.EndsWith("Configuration") Then My.Settings.cnstApplication_Default_Configuration = Math.Abs(CSByte(chkboxConfiguration_DefaultFileConfiguration.Checked))
+                    If tSender.EndsWith("Sensor") Then My.Settings.cnstApplication_Default_Sensor = Math.Abs(CSByte(chkboxConfiguration_DefaultFileSensor.Checked))
                 End If
             End If
         Catch ex As Exception

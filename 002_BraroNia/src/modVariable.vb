@@ -54,6 +54,55 @@ Module modVariable
         Speed_SpeedTeeth
     End Enum
     'Calculator
+    Enum enumCalculatorInput As UShort
+        Displacement
+        Velocity
+        Acceleration
+    End Enum
+    Enum enumCalculatorOutputDisplacement As UShort
+        D_SMAX
+        D_0P
+        D_PP
+    End Enum
+    Enum enumCalculatorOutputVelocity As UShort
+        V_RMS
+        V_0P
+        V_PP
+        D_0P
+        D_PP
+    End Enum
+    ''' <summary>
+    ''' 1-based: position i of the unit combo box is member i+1.
+    ''' </summary>
+    Enum enumCalculatorCurrentDCUnitOutput As UShort
+        DCD = 1
+        DCV
+        DCA
+        DCN
+        DCGap
+        DCCal
+    End Enum
+    ''' <summary>
+    ''' 1-based: row 0 of the sensor arrays is left free.
+    ''' </summary>
+    Enum enumCalculatorSensor As UShort
+        PR6422 = 1
+        PR6423
+        PR6424
+        PR6425
+        PR6426
+        EZ1050
+        EZ1080
+        W793
+        W786A
+        W793V
+        W793V_5
+        W793V_35
+        PR9268_020
+        PR9268_030
+        PR9268_060
+        PR9266
+    End Enum
     Structure strucCalculator
         Dim sText As String
         Dim sUnit_EU As String
