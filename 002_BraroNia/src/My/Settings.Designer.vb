@@ -3498,6 +3498,14 @@ Namespace My
             End Set
         End Property
 
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("203.0.113.10")>  _
+        Public ReadOnly Property cnstFTPConnection_Host() As String
+            Get
+                Return CType(Me("cnstFTPConnection_Host"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
