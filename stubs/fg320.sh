@@ -7,8 +7,7 @@ cd "$(dirname "$0")/FG320"
 PORT=${1:-/tmp/ttyFG320}
 LOG=${2:-/tmp/fg320.log}
 command -v socat >/dev/null || { apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q socat; }
-dotnet build -nologo -v q FG320.vbproj >/dev/null
-gcc -shared -fPIC -O2 -o bin/ptyserial.so ptyserial.c -ldl
+dotnet build -nologo -v q FG320.vbproj >/dev/null   # also builds bin/ptyserial.so
 rm -f "$PORT"
 SIZE=$(stat -c %s "$LOG" 2>/dev/null || echo 0)
 nohup mono bin/Debug/net48/FG320.exe "$PORT" "$LOG" >/dev/null 2>&1 &

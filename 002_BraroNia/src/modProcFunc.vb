@@ -181,9 +181,11 @@ Partial Module modProcFunc
 
             Call prSetting_DefaultLoad_SW() 'na formAbout naplni hodnoty
 
-            Call prFormControl_MySetting() 'nastaveni okna Settings po startu
-
+            ' The language texts (strText_True/False among them) are set before the form
+            ' controls take them.
             Call prLanguage(strLanguage) 'nastaveni okna Settings po startu
+
+            Call prFormControl_MySetting() 'nastaveni okna Settings po startu
 
             Call prCalculatorSensor_Clear()
             ' Run after the language and form setup, so that the special-function handling works

@@ -1,0 +1,51 @@
+Imports System.Threading
+Imports System.Windows.Forms
+
+''' <summary>
+''' Starts BraroNia once per test run through its own entry point (My.Application, the two-copy
+''' check, frmMain_Load) on an STA thread, and runs the tests' steps on that UI thread.
+''' </summary>
+Public Class BraroNiaApp
+    Public ReadOnly Form As BraroNia.frmMain
+
+    Public Sub New()
+        Dim t As New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do While Form Is Nothing And sw.Elapsed.TotalSeconds < 120
+            Thread.Sleep(200)
+            Form = Application.OpenForms.OfType(Of BraroNia.frmMain)().FirstOrDefault()
+        Loop
+        Assert.NotNull(Form)
+        Do Until Ui(Function() Form.Visible)
+            Thread.Sleep(200)
+        Loop
+    End Sub
+
+    ''' <summary>Runs f on the UI thread; a step that blocks (a message box) fails the test.</summary>
+    Public Function Ui(Of T)(f As Func(Of T)) As T
+        Dim r As IAsyncResult = Form.BeginInvoke(f)
+        Assert.True(r.AsyncWaitHandle.WaitOne(60000), "UI thread blocked")
+        Return CType(Form.EndInvoke(r), T)
+    End Function
+
+    Public Sub Ui(a As Action)
+        Ui(Function() As Object
+               a()
+               Return Nothing
+           End Function)
+    End Sub
+
+    Public ReadOnly Property AppDir As String
+        Get
+            Return Path.GetDirectoryName(GetType(BraroNia.frmMain).Assembly.Location)
+        End Get
+    End Property
+End Class
+
+<CollectionDefinition("BraroNia")>
+Public Class BraroNiaCollection
+    Implements ICollectionFixture(Of BraroNiaApp)
+End Class
