@@ -7,6 +7,8 @@ Imports System.Windows.Forms
 ''' </summary>
 Public Class BraroNiaApp
     Public ReadOnly Form As BraroNia.frmMain
+    ''' <summary>The generator's stand-in: up before the program, whose registry scan reads it once.</summary>
+    Public ReadOnly Device As New FG320Device
 
     Public Sub New()
         Dim t As New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))

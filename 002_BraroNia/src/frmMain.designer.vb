@@ -529,7 +529,7 @@ Partial Class frmMain
         Me.tabHardware.Padding = New System.Windows.Forms.Padding(3)
         Me.tabHardware.Size = New System.Drawing.Size(723, 273)
         Me.tabHardware.TabIndex = 11
-        Me.tabHardware.Tag = "INFO"
+        Me.tabHardware.Tag = "HARDWARE_INFO"
         Me.tabHardware.Text = "HARDWARE INFO"
         Me.tabHardware.UseVisualStyleBackColor = True
         '

@@ -393,6 +393,8 @@ Partial Module modForm
             AddHandler rbtnModeCurrent_Current_DC_AC.CheckedChanged, AddressOf prCurrentModeOutput
             AddHandler rbtnModeCurrent_Current_DC_AC_KPPassive.CheckedChanged, AddressOf prCurrentModeOutput
             AddHandler rbtnModeCurrent_Current_DC_AC_KP.CheckedChanged, AddressOf prCurrentModeOutput
+            AddHandler cboxModeSignal_SignalShape.SelectedIndexChanged, AddressOf prSignalShape_SelectedIndexChanged
+            AddHandler cboxModeCurrent_SignalShape.SelectedIndexChanged, AddressOf prSignalShape_SelectedIndexChanged
 
             'Handlers - ramp
             AddHandler trackbarRampConfiguration_Position.ValueChanged, AddressOf prRampPosition_ValueChanged

@@ -384,6 +384,7 @@ Partial Module modProcFunc
 
             ' The failing port is dropped from the list and Open is disabled, so the same entry
             ' cannot be chosen again until the list is rebuilt.
+            If frmMain.COMPort.IsOpen Then frmMain.COMPort.Close()
             cboxCOMPort.Items.Remove(cboxCOMPort.Text)
             btnCOMPort_Open.Enabled = False
 

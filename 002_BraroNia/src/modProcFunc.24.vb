@@ -509,6 +509,35 @@ Partial Module modProcFunc
 
     End Sub
 
+    ''' <summary>
+    ''' Shape of the signal or current mode: the picture follows the shape (combo order Off, Sine,
+    ''' Square, Triangle, Saw, User), the shape is kept and the mode's values are sent.
+    ''' </summary>
+    Public Sub prSignalShape_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        Dim oPicture As PictureBox = pboxModeSignal_SignalShape
+        If sender.Name.ToString.Contains("ModeCurrent") Then oPicture = pboxModeCurrent_SignalShape
+
+        Select Case sender.SelectedIndex
+            Case 0 : oPicture.Image = My.Resources.function_off
+            Case 1 : oPicture.Image = My.Resources.function_sine
+            Case 2 : oPicture.Image = My.Resources.function_square
+            Case 3 : oPicture.Image = My.Resources.function_triangle
+            Case 4 : oPicture.Image = My.Resources.function_saw
+            Case 5 : oPicture.Image = My.Resources.function_user
+        End Select
+        If blnInicialization = True Then Exit Sub
+
+        If oPicture Is pboxModeCurrent_SignalShape Then
+            genCurrentSignalShape = sender.Text
+        Else
+            genSignalSignalShape = sender.Text
+        End If
+        If strLanguage = "EN" Then prLogging(fnDT() & " - data ... Signal Shape = " & sender.Text)
+        If strLanguage = "CZ" Then prLogging(fnDT() & " - data ... Tvar signalu = " & sender.Text)
+
+        frmMain.prValuesSend()
+    End Sub
+
 #End Region
 
 End Module

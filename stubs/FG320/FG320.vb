@@ -61,8 +61,13 @@ Module modFG320
 
             ' Registered like a plugged-in device: present in the device map, and as the port of an
             ' instance of the generator's USB vendor/product ID.
-            Registry.LocalMachine.CreateSubKey("Hardware\DeviceMap\SerialComm").SetValue(strRegName, strPort)
-            Registry.LocalMachine.CreateSubKey("System\CurrentControlSet\Enum\USB\VID_0483&PID_5740\" & Path.GetFileName(strPort) & "\Device Parameters").SetValue("PortName", strPort)
+            ' Mono writes a key's values to its files when the key is closed.
+            Using rkMap As RegistryKey = Registry.LocalMachine.CreateSubKey("Hardware\DeviceMap\SerialComm")
+                rkMap.SetValue(strRegName, strPort)
+            End Using
+            Using rkDevice As RegistryKey = Registry.LocalMachine.CreateSubKey("System\CurrentControlSet\Enum\USB\VID_0483&PID_5740\" & Path.GetFileName(strPort) & "\Device Parameters")
+                rkDevice.SetValue("PortName", strPort)
+            End Using
 
             fsIn = New FileStream(strDevice, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
             fsOut = New FileStream(strDevice, FileMode.Open, FileAccess.Write, FileShare.ReadWrite)
@@ -78,7 +83,9 @@ Module modFG320
             Call prLog("stopped: " & ex.Message)
         Finally
             ' Unplugged: gone from the device map (the USB instance stays, as on Windows).
-            Registry.LocalMachine.CreateSubKey("Hardware\DeviceMap\SerialComm").DeleteValue(strRegName, False)
+            Using rkMap As RegistryKey = Registry.LocalMachine.CreateSubKey("Hardware\DeviceMap\SerialComm")
+                rkMap.DeleteValue(strRegName, False)
+            End Using
             If psSocat IsNot Nothing AndAlso Not psSocat.HasExited Then psSocat.Kill()
         End Try
     End Sub
