@@ -109,6 +109,31 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub SpeedRamp_SendsStartThenStopSpeedWithTheRampTimeAndRunsItsTimer()
+        prConnect(app.Form.tabHardwareMode_Speed)
+        Try
+            app.Ui(Sub()
+                       rbtnHardware_RampTime_Exponential.Checked = True
+                       dev.Mark()
+                       btnModeSpeed_RampTime_Use.PerformClick()
+                   End Sub)
+            dev.Command("SR 0 0")
+            Dim sSent As String() = dev.Received()
+            Assert.Equal(4, sSent.Length)
+            Assert.StartsWith("SD ", sSent(1))
+            Assert.EndsWith(" 1", sSent(2))
+            Assert.NotEqual(sSent(1), sSent(3))
+            Assert.True(app.Ui(Function() app.Form.tmrSpeedAcceleration.Enabled))
+        Finally
+            app.Ui(Sub()
+                       app.Form.tmrSpeedAcceleration.Enabled = False
+                       rbtnHardware_RampTime_Linear.Checked = True
+                   End Sub)
+            prDisconnect()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub CurrentModes_SendTheDCCurrentAndTheCurrentWithItsTypeAndShape()
         prConnect(app.Form.tabHardwareMode_CurrentDC)
         Try
