@@ -24,7 +24,7 @@ Partial Module modProcFunc
         End If
 
         If (chrtCurrentDC.Titles.Count = 0) Then
-            chrtCurrentDC.Titles.Add("Title")
+            chrtCurrentDC.Titles.Add(New DataVisualization.Charting.Title("Title"))
         End If
 
         chrtCurrentDC.Titles(0).Text = ""

@@ -432,6 +432,13 @@ Partial Module modForm
             AddHandler cboxVibrationCalculator_Input_Value.SelectedIndexChanged, AddressOf prVibrationCalculator_SelectedIndexChange
             AddHandler btnVibrationCalculator_Convert.Click, AddressOf prVibrationCalculator
 
+            'Handlers - calculator, sensor and ramp setup lists, DC input ranges
+            For Each oControl In {cboxCalculatorInput, cboxCalculatorOutput, cboxCalculatorInput_Sensor, cboxCalculatorSignalDC_Input, cboxCalculatorCurrentDC_Input, cboxCalculatorCurrentDCUnit_Output, cboxRampSetup_Sensor, cboxRampSetup_Input, cboxRampSetup_Output}
+                AddHandler CType(oControl, ComboBox).SelectedIndexChanged, AddressOf prCalculator_SelectedIndexChanged
+            Next
+            AddHandler numCalculatorSignalDCMin_Input.ValueChanged, AddressOf prCalculator_SelectedIndexChanged
+            AddHandler numCalculatorSignalDCMax_Input.ValueChanged, AddressOf prCalculator_SelectedIndexChanged
+
             'Handlers - hardware, configuration
             AddHandler rbtnHardware_RampTime_Linear.CheckedChanged, AddressOf prHardware_RampTimeOutput
             AddHandler rbtnHardware_RampTime_Exponential.CheckedChanged, AddressOf prHardware_RampTimeOutput

@@ -57,7 +57,7 @@ Partial Module modProcFunc
 
                     'Create Title for Signal Overview Chart
                     If .Titles.Count = 0 Then
-                        .Titles.Add("Title")
+                        .Titles.Add(New DataVisualization.Charting.Title("Title"))
                     End If
                     ' The title is set to the user function name only when the shape is the user
                     ' signal. In every other case it is reset to empty, so a name from an earlier
@@ -455,7 +455,7 @@ Partial Module modProcFunc
 
                     'Create Title for Signal Overview Chart
                     If .Titles.Count = 0 Then
-                        .Titles.Add("Title")
+                        .Titles.Add(New DataVisualization.Charting.Title("Title"))
                     End If
                     ' Current mode takes its shape from genCurrentSignalShape, so the title
                     ' follows that setting and not the voltage shape.

@@ -159,7 +159,7 @@ Partial Module modProcFunc
         If chrtSignalDC.ChartAreas.Count = 0 Then chrtSignalDC.ChartAreas.Add("SignalDC")
         ' The chart area and title are created only on the first call and reused afterwards. The
         ' area name used throughout below must match the one added here.
-        If chrtSignalDC.Titles.Count = 0 Then chrtSignalDC.Titles.Add("Title")
+        If chrtSignalDC.Titles.Count = 0 Then chrtSignalDC.Titles.Add(New DataVisualization.Charting.Title("Title"))
         chrtSignalDC.Titles(0).Text = ""
         chrtSignalDC.Titles(0).DockedToChartArea = "SignalDC"
         chrtSignalDC.Titles(0).Font = New Font(chrtSignalDC.Font.FontFamily, 12, FontStyle.Regular)

@@ -130,7 +130,7 @@ Partial Module modProcFunc
             ' The area and title are created once and then reused. Later lines look the area up by
             ' the name "Ramp", so both names must stay the same.
             If .ChartAreas.Count = 0 Then .ChartAreas.Add("Ramp")
-            If .Titles.Count = 0 Then .Titles.Add("Title")
+            If .Titles.Count = 0 Then .Titles.Add(New Title("Title"))
             ' The title shows the user function name only for the user signal shape and is cleared
             ' otherwise, so an earlier name does not linger.
             If genSignalSignalShape = My.Settings.cnstSignalShape_UserSignal Then
