@@ -328,67 +328,72 @@ Partial Module modProcFunc
         Dim sender_Name As String = sender.Name.ToString
         Dim iSensor As Integer = cboxCalculatorInput_Sensor.SelectedIndex
 
-        'DC input ranges give the signal (V) and current (mA) range the calculator output is mapped on
-        Select Case cboxCalculatorSignalDC_Input.SelectedIndex
-            Case 0 : iSignalDCMin = My.Settings.cnstCalculatorSignalDCInput_1_Min : iSignalDCMax = My.Settings.cnstCalculatorSignalDCInput_1_Max
-            Case 1 : iSignalDCMin = My.Settings.cnstCalculatorSignalDCInput_2_Min : iSignalDCMax = My.Settings.cnstCalculatorSignalDCInput_2_Max
-            Case 2 : iSignalDCMin = numCalculatorSignalDCMin_Input.Value : iSignalDCMax = numCalculatorSignalDCMax_Input.Value
-        End Select
-        Select Case cboxCalculatorCurrentDC_Input.SelectedIndex
-            Case 0 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_1_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_1_Max
-            Case 1 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_2_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_2_Max
-            Case 2 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_3_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_3_Max
-        End Select
-        lblCalculatorCurrentDCMinUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
-        lblCalculatorCurrentDCMaxUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
-        lblCalculatorCurrentDCValueUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
+        Try
+            'DC input ranges give the signal (V) and current (mA) range the calculator output is mapped on
+            Select Case cboxCalculatorSignalDC_Input.SelectedIndex
+                Case 0 : iSignalDCMin = My.Settings.cnstCalculatorSignalDCInput_1_Min : iSignalDCMax = My.Settings.cnstCalculatorSignalDCInput_1_Max
+                Case 1 : iSignalDCMin = My.Settings.cnstCalculatorSignalDCInput_2_Min : iSignalDCMax = My.Settings.cnstCalculatorSignalDCInput_2_Max
+                Case 2 : iSignalDCMin = numCalculatorSignalDCMin_Input.Value : iSignalDCMax = numCalculatorSignalDCMax_Input.Value
+            End Select
+            Select Case cboxCalculatorCurrentDC_Input.SelectedIndex
+                Case 0 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_1_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_1_Max
+                Case 1 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_2_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_2_Max
+                Case 2 : iCurrentDCMin = My.Settings.cnstCalculatorCurrentDCInput_3_Min : iCurrentDCMax = My.Settings.cnstCalculatorCurrentDCInput_3_Max
+            End Select
+            lblCalculatorCurrentDCMinUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
+            lblCalculatorCurrentDCMaxUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
+            lblCalculatorCurrentDCValueUnit_Output.Text = cboxCalculatorCurrentDCUnit_Output.Text
 
-        'Lists being cleared or filled
-        If blnInicialization Or (TypeOf sender Is ComboBox AndAlso sender.SelectedIndex < 0) Then Exit Sub
+            'Lists being cleared or filled
+            If blnInicialization Or (TypeOf sender Is ComboBox AndAlso sender.SelectedIndex < 0) Then Exit Sub
 
-        Select Case sender_Name
-            Case "cboxCalculatorInput_Sensor", "cboxRampSetup_Sensor"
-                'Sensor gives the sensitivity, input and output type (combo position = sensor slot)
-                If sender_Name = "cboxRampSetup_Sensor" Then iSensor = cboxRampSetup_Sensor.SelectedIndex
-                If iSensor = 0 Then Exit Sub
-                If sender_Name = "cboxRampSetup_Sensor" Then
-                    If strUnit = "Imperial" Then numRampSetup_Sensitivity.Value = arrCalculatorSensor(iSensor).sSensitivity_US Else numRampSetup_Sensitivity.Value = arrCalculatorSensor(iSensor).sSensitivity_EU
-                    cboxRampSetup_Input.SelectedIndex = arrCalculatorSensor(iSensor).sTypeInput
-                    cboxRampSetup_Output.SelectedIndex = arrCalculatorSensor(iSensor).sTypeOutput
-                Else
-                    If strUnit = "Imperial" Then numCalculatorInput.Value = arrCalculatorSensor(iSensor).sSensitivity_US Else numCalculatorInput.Value = arrCalculatorSensor(iSensor).sSensitivity_EU
-                    cboxCalculatorInput.SelectedIndex = arrCalculatorSensor(iSensor).sTypeInput
-                    cboxCalculatorOutput.SelectedIndex = arrCalculatorSensor(iSensor).sTypeOutput
-                End If
+            Select Case sender_Name
+                Case "cboxCalculatorInput_Sensor", "cboxRampSetup_Sensor"
+                    'Sensor gives the sensitivity, input and output type (combo position = sensor slot)
+                    If sender_Name = "cboxRampSetup_Sensor" Then iSensor = cboxRampSetup_Sensor.SelectedIndex
+                    If iSensor = 0 Then Exit Sub
+                    If sender_Name = "cboxRampSetup_Sensor" Then
+                        If strUnit = "Imperial" Then numRampSetup_Sensitivity.Value = arrCalculatorSensor(iSensor).sSensitivity_US Else numRampSetup_Sensitivity.Value = arrCalculatorSensor(iSensor).sSensitivity_EU
+                        cboxRampSetup_Input.SelectedIndex = arrCalculatorSensor(iSensor).sTypeInput
+                        cboxRampSetup_Output.SelectedIndex = arrCalculatorSensor(iSensor).sTypeOutput
+                    Else
+                        If strUnit = "Imperial" Then numCalculatorInput.Value = arrCalculatorSensor(iSensor).sSensitivity_US Else numCalculatorInput.Value = arrCalculatorSensor(iSensor).sSensitivity_EU
+                        cboxCalculatorInput.SelectedIndex = arrCalculatorSensor(iSensor).sTypeInput
+                        cboxCalculatorOutput.SelectedIndex = arrCalculatorSensor(iSensor).sTypeOutput
+                    End If
 
-            Case "cboxCalculatorInput"
-                'Outputs offered for the input, the output selection shows and sends the amplitude
-                lblCalculatorInput_Info.Text = arrCalculator(cboxCalculatorInput.SelectedIndex, 0).sText
-                Call prCalculatorCreate_Output(cboxCalculatorInput.SelectedIndex, 0)
+                Case "cboxCalculatorInput"
+                    'Outputs offered for the input, the output selection shows and sends the amplitude
+                    lblCalculatorInput_Info.Text = arrCalculator(cboxCalculatorInput.SelectedIndex, 0).sText
+                    Call prCalculatorCreate_Output(cboxCalculatorInput.SelectedIndex, 0)
 
-            Case "cboxCalculatorOutput"
-                lblCalculatorOutput_Info.Text = arrCalculator(cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex + 1).sText
-                frmMain.prValuesCheck_ModeSignal()
-                frmMain.prValuesSend()
+                Case "cboxCalculatorOutput"
+                    lblCalculatorOutput_Info.Text = arrCalculator(cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex + 1).sText
+                    frmMain.prValuesCheck_ModeSignal()
+                    frmMain.prValuesSend()
 
-            Case "cboxRampSetup_Input"
-                Call prRampSetupCreate_Output(cboxRampSetup_Input.SelectedIndex, 0)
-                Call prRampSetupShow_UserConfiguration(cboxRampSetup_Input.SelectedIndex, 0)
+                Case "cboxRampSetup_Input"
+                    Call prRampSetupCreate_Output(cboxRampSetup_Input.SelectedIndex, 0)
+                    Call prRampSetupShow_UserConfiguration(cboxRampSetup_Input.SelectedIndex, 0)
 
-            Case "cboxRampSetup_Output"
-                lblRampSetup_Output_Info.Text = arrCalculator(cboxRampSetup_Input.SelectedIndex, cboxRampSetup_Output.SelectedIndex + 1).sText
-                Call prRampSetupType_SelectedIndexChanged(sender, e)
+                Case "cboxRampSetup_Output"
+                    lblRampSetup_Output_Info.Text = arrCalculator(cboxRampSetup_Input.SelectedIndex, cboxRampSetup_Output.SelectedIndex + 1).sText
+                    Call prRampSetupType_SelectedIndexChanged(sender, e)
 
-            Case "cboxCalculatorSignalDC_Input", "numCalculatorSignalDCMin_Input", "numCalculatorSignalDCMax_Input"
-                frmMain.prValuesCheck_ModeSignalDC()
-                frmMain.prValuesSend()
-                Call prShowSignal_SignalDC()
+                Case "cboxCalculatorSignalDC_Input", "numCalculatorSignalDCMin_Input", "numCalculatorSignalDCMax_Input"
+                    frmMain.prValuesCheck_ModeSignalDC()
+                    frmMain.prValuesSend()
+                    Call prShowSignal_SignalDC()
 
-            Case "cboxCalculatorCurrentDC_Input", "cboxCalculatorCurrentDCUnit_Output"
-                frmMain.prValuesCheck_ModeCurrentDC()
-                frmMain.prValuesSend()
-                Call prShowSignal_CurrentDC()
-        End Select
+                Case "cboxCalculatorCurrentDC_Input", "cboxCalculatorCurrentDCUnit_Output"
+                    frmMain.prValuesCheck_ModeCurrentDC()
+                    frmMain.prValuesSend()
+                    Call prShowSignal_CurrentDC()
+            End Select
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prCalculator_SelectedIndexChanged", ex.Message & ex.StackTrace)
+        End Try
 
     End Sub
 

@@ -187,7 +187,6 @@ Partial Module modProcFunc
 
             Call prFormControl_MySetting() 'nastaveni okna Settings po startu
 
-            Call prCalculatorSensor_Clear()
             ' Run after the language and form setup, so that the special-function handling works
             ' on the finished form.
             Call prHardware_SpecialFunction(blnHardware_SpecialFunction)
