@@ -15,6 +15,7 @@ Partial Module modProcFunc
 
 
         ' Chart formatting
+        Try
         chrtCurrentDC.BackColor = cnstFormColorBackground_Chart
 
         ' An area is added only when none exists. Every later lookup uses the name "CurrentDC", so
@@ -162,6 +163,10 @@ Partial Module modProcFunc
             chrtCurrentDC.Series("Value").Points.AddXY(idx, Convert.ToDouble(CDec(lblCalculatorCurrentDCValuePercentageInfo_Output.Text)))
         Next
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal_CurrentDC", ex.Message & ex.StackTrace)
+        End Try
     End Sub
 
     ''' <summary>

@@ -513,16 +513,16 @@ Partial Public Class frmMain
                 Else
                     If sngSignalAmplitude < My.Settings.cnstSignalAmplitude_Min Then
                         genSignalAmplitude = My.Settings.cnstSignalAmplitude_Min
-                        ' The amplitude control still holds its previous value at this point,
-                        ' because it is written only after both branches.
-                        genCalculatorOutput = calculateValueOutput(strUnit, numCalculatorInput.Value, numModeSignal_Amplitude.Value, numModeSignal_Frequency.Value, cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex)
+                        ' The output is recomputed from the limited amplitude; the amplitude control
+                        ' is written only after both branches.
+                        genCalculatorOutput = calculateValueOutput(strUnit, numCalculatorInput.Value, genSignalAmplitude, numModeSignal_Frequency.Value, cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex)
                         ' Assigning a NumericUpDown a value outside its Minimum and Maximum raises
                         ' ArgumentOutOfRangeException, which ends up in the Catch below.
                         numCalculatorOutput.Value = Math.Round(genCalculatorOutput, My.Settings.cnstCalculatorOutput_DecimalPlaces)
                     End If
                     If sngSignalAmplitude > My.Settings.cnstSignalAmplitude_Max Then
                         genSignalAmplitude = My.Settings.cnstSignalAmplitude_Max
-                        genCalculatorOutput = calculateValueOutput(strUnit, numCalculatorInput.Value, numModeSignal_Amplitude.Value, numModeSignal_Frequency.Value, cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex)
+                        genCalculatorOutput = calculateValueOutput(strUnit, numCalculatorInput.Value, genSignalAmplitude, numModeSignal_Frequency.Value, cboxCalculatorInput.SelectedIndex, cboxCalculatorOutput.SelectedIndex)
                         numCalculatorOutput.Value = Math.Round(genCalculatorOutput, My.Settings.cnstCalculatorOutput_DecimalPlaces)
                     End If
                 End If

@@ -37,6 +37,7 @@ Partial Module modProcFunc
 
         ' Only "SIGNAL" and "CURRENT" draw anything. Any other mode leaves the chart exactly as
         ' the last call left it.
+        Try
         Select Case txtHardwareMode
             Case "SIGNAL"
                 ' The voltage Y axis spans two amplitudes on each side of the offset, with a grid
@@ -806,6 +807,10 @@ Partial Module modProcFunc
                 Exit Sub
         End Select
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal", ex.Message & ex.StackTrace)
+        End Try
     End Sub
 
 

@@ -24,6 +24,7 @@ Partial Module modProcFunc
 
         Dim iSignal As Integer
 
+        Try
         Select Case txtHardwareMode
             Case "SIGNAL"
                 ' Steps are read from index 1 up to the step count in the form, so the array needs
@@ -327,6 +328,10 @@ Partial Module modProcFunc
                 Next
 
         End Select
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowRamp", ex.Message & ex.StackTrace)
+        End Try
     End Sub
 
 #End Region

@@ -122,6 +122,7 @@ Partial Module modProcFunc
                 cboxCalculatorCurrentDCUnit_Output.SelectedIndex = .cnstCalculatorCurrentDCUnit_Setting
                 numCalculatorCurrentDCMin_Output.Value = .cnstCalculatorCurrentDCMin_Setting
                 numCalculatorCurrentDCMax_Output.Value = .cnstCalculatorCurrentDCMax_Setting
+                numCalculatorCurrentDCValue_Output.Maximum = .cnstCalculatorCurrentDCMax_Setting
                 numCalculatorCurrentDCValue_Output.Value = .cnstCalculatorCurrentDCValue_Setting
 
                 ' vibration calculator
