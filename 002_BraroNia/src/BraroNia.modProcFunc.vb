@@ -15,6 +15,7 @@ Partial Module modProcFunc
 
 
         ' Chart formatting
+        Try
         chrtCurrentDC.BackColor = cnstFormColorBackground_Chart
 
         ' An area is added only when none exists. Every later lookup uses the name "CurrentDC", so
@@ -24,7 +25,7 @@ Partial Module modProcFunc
         End If
 
         If (chrtCurrentDC.Titles.Count = 0) Then
-            chrtCurrentDC.Titles.Add("Title")
+            chrtCurrentDC.Titles.Add(New DataVisualization.Charting.Title("Title"))
         End If
 
         chrtCurrentDC.Titles(0).Text = ""
@@ -162,6 +163,10 @@ Partial Module modProcFunc
             chrtCurrentDC.Series("Value").Points.AddXY(idx, Convert.ToDouble(CDec(lblCalculatorCurrentDCValuePercentageInfo_Output.Text)))
         Next
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal_CurrentDC", ex.Message & ex.StackTrace)
+        End Try
     End Sub
 
     ''' <summary>
