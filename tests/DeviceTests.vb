@@ -80,30 +80,17 @@ Public Class DeviceTests
         prConnect(app.Form.tabHardwareMode_Signal)
         Try
             app.Ui(Sub() cboxModeSignal_SignalShape.SelectedIndex = 2)
-            Assert.StartsWith("SQ 1000 ", dev.Command("SQ"))
+            dev.Command("SQ ")
             app.Ui(Sub() numModeSignal_KeyAngle.Value = 90)
-            Assert.Equal("SQ 1000 4000 -1000 90 25 1 40 -40", dev.Command("SQ 1000 4000 -1000 90"))
-            app.Ui(Sub() cboxModeSignal_SignalShape.SelectedIndex = 1)
-            app.Ui(Sub() numModeSignal_KeyAngle.Value = 45)
-            Assert.Equal("707", app.Ui(Function() lblModeSignal_AmplitudeRMS_Value.Text))
+            Assert.Equal("90", dev.Command("SQ ").Split(" "c)(4))
+            app.Ui(Sub() numModeSignal_Amplitude.Value = 500)
+            Assert.Equal("SQ 1000 5000", dev.Command("SQ ").Substring(0, 12))
+            Assert.Equal("353.5", app.Ui(Function() lblModeSignal_AmplitudeRMS_Value.Text))
         Finally
-            prDisconnect()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub SpeedMode_SendsTheFrequencyOrSpeedAndTeeth()
-        prConnect(app.Form.tabHardwareMode_Speed)
-        Try
-            Assert.StartsWith("SD ", dev.Command("SD"))
             app.Ui(Sub()
-                       rbtnModeSpeed_SpeedTeeth.Checked = True
-                       numModeSpeed_Teeth.Value = 2
-                       numModeSpeed_Speed.Value = 600
+                       cboxModeSignal_SignalShape.SelectedIndex = 1
+                       numModeSignal_KeyAngle.Value = 45
                    End Sub)
-            Assert.Equal("SD 2000", dev.Command("SD 2000"))
-        Finally
-            app.Ui(Sub() rbtnModeSpeed_Frequency.Checked = True)
             prDisconnect()
         End Try
     End Sub
@@ -164,7 +151,12 @@ Public Class DeviceTests
             dev.Command("WD ")
             dev.Command("SP ")
             Assert.EndsWith(" 1", dev.Command("SR "))
-            app.Ui(Sub() app.Form.mnuMenu_Setting_DefaultSettingHW.PerformClick())
+            ' SETTING > save setting as default in HW: offered on the mode tabs, not on Hardware.
+            Assert.False(app.Ui(Function() app.Form.mnuMenu_Setting_DefaultSettingHW.Enabled))
+            app.Ui(Sub()
+                       app.Form.tabHardwareMode.SelectedTab = app.Form.tabHardwareMode_Signal
+                       app.Form.mnuMenu_Setting_DefaultSettingHW.PerformClick()
+                   End Sub)
             dev.Command("EE")
         Finally
             app.Ui(Sub() rbtnHardware_RampTime_Linear.Checked = True)

@@ -176,10 +176,10 @@ Partial Module modProcFunc
             .Series("Signal_3").BorderWidth = 3
             .Series("Signal_4").BorderWidth = 3
             If .Legends.Count Then .Legends.Clear()
-            .Legends.Add("Signal_1")
-            .Legends.Add("Signal_2")
-            .Legends.Add("Signal_3")
-            .Legends.Add("Signal_4")
+            .Legends.Add(New Legend("Signal_1"))
+            .Legends.Add(New Legend("Signal_2"))
+            .Legends.Add(New Legend("Signal_3"))
+            .Legends.Add(New Legend("Signal_4"))
             .ChartAreas("Ramp").AxisX.Title = "T"
             .ChartAreas("Ramp").AxisX.LineColor = cnstFormColor_Chart_Text
             .ChartAreas("Ramp").AxisX.TitleForeColor = cnstFormColor_Chart_Text
