@@ -145,7 +145,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub mnuMenu_Language_DE_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Language_DE.Click
 
-        prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_EN)
+        prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_DE)
 
         mnuMenu_Language_EN.Image = Nothing
         mnuMenu_Language_CZ.Image = Nothing
@@ -159,7 +159,7 @@ Partial Public Class frmMain
     End Sub
     Private Sub mnuMenu_Language_ES_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMenu_Language_ES.Click
 
-        prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_EN)
+        prLogging(fnDT() & resLanguageResource.LogFile_menu_Language_ES)
 
         mnuMenu_Language_EN.Image = Nothing
         mnuMenu_Language_CZ.Image = Nothing

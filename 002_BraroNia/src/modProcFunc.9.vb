@@ -62,11 +62,11 @@ Partial Module modProcFunc
                 genCurrentFrequency = .cnstCurrentFrequency_Setting
                 genCurrentAmplitude = .cnstCurrentAmplitude_Setting
                 genCurrentDCoffset = .cnstCurrentDCOffset_Setting
-                genCurrentKeyAngle = .cnstSignalKeyAngle_Setting
-                genCurrentKeyPulseLength = .cnstSignalKeyPulseLength_Setting
-                genCurrentOrder = .cnstSignalOrder_Setting
-                genCurrentKeyLevelLow = .cnstSignalKeyLevelLow_Setting
-                genCurrentKeyLevelHigh = .cnstSignalKeyLevelHigh_Setting
+                genCurrentKeyAngle = .cnstCurrentKeyAngle_Setting
+                genCurrentKeyPulseLength = .cnstCurrentKeyPulseLength_Setting
+                genCurrentOrder = .cnstCurrentOrder_Setting
+                genCurrentKeyLevelLow = .cnstCurrentKeyLevelLow_Setting
+                genCurrentKeyLevelHigh = .cnstCurrentKeyLevelHigh_Setting
 
                 ' hardware
                 genHardwareRampTime = .cnstHardwareRampTime_Setting

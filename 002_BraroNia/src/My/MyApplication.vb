@@ -18,10 +18,10 @@ Partial Friend Class MyApplication
         ' Show the message.
         If (appMutex_CreatedNew = False) Then
 
-            ' A language setting other than EN or CS shows no notice, but startup is still
+            ' A language setting other than EN or CZ shows no notice, but startup is still
             ' cancelled.
             If (My.Settings.cnstApplication_Language_Setting = "EN") Then MessageBox.Show("Application already runnig - already runnig twice.", My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-            If (My.Settings.cnstApplication_Language_Setting = "CS") Then MessageBox.Show("Aplikace je již spuštěna - již běží dvakrát.", My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            If (My.Settings.cnstApplication_Language_Setting = "CZ") Then MessageBox.Show("Aplikace je již spuštěna - již běží dvakrát.", My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             ' Cancelling stops startup before the main form is created.
             e.Cancel = True
         End If
