@@ -25,6 +25,7 @@ Partial Module modProcFunc
         Dim iStart As UInt32
         Dim iStop As UInt32
         Dim str_SpeedAcc As String = ""
+        Try
 
 
         ' Order the two ramp speeds so the Y axis minimum is never above its maximum. A falling
@@ -44,7 +45,7 @@ Partial Module modProcFunc
         If chrtSpeedAcc.ChartAreas.Count = 0 Then chrtSpeedAcc.ChartAreas.Add("SpeedAcc")
         ' The chart area and title are created only on the first call and reused afterwards. The
         ' area name used throughout below must match the one added here.
-        If chrtSpeedAcc.Titles.Count = 0 Then chrtSpeedAcc.Titles.Add("Title")
+        If chrtSpeedAcc.Titles.Count = 0 Then chrtSpeedAcc.Titles.Add(New DataVisualization.Charting.Title("Title"))
 
         chrtSpeedAcc.Titles(0).Text = ""
         ' The title is docked to the chart area by name, so this string must match the area name.
@@ -142,6 +143,10 @@ Partial Module modProcFunc
             chrtSpeedAcc.Series("SpeedAcc").Points.AddXY(arrHardware_Speed_Exponential(k).sAxisX_Time, arrHardware_Speed_Exponential(k).sAxisY_Value)
         Next
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal_Speed_Acceleration", ex.Message & ex.StackTrace)
+        End Try
 
     End Sub
 
