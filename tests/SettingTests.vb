@@ -45,18 +45,21 @@ Public Class SettingTests
     Public Sub SaveSettingAsDefault_IsFoundAgainAtTheNextStart()
         Dim dOld As Decimal = app.Ui(Function() numModeCurrent_Order.Value)
         app.Ui(Sub() numModeCurrent_Order.Value = 3)
+        app.Ui(Sub() cboxModeCurrent_SignalShape.Text = "SQUARE")
         app.Ui(Sub() app.Form.mnuMenu_Setting_DefaultSettingSW.PerformClick())
         Assert.Equal(3D, BraroNia.My.Settings.cnstCurrentOrder_Setting)
         ' what the next start runs (prInitialization)
         app.Ui(Sub() numModeCurrent_Order.Value = dOld)
+        app.Ui(Sub() cboxModeCurrent_SignalShape.Text = "SINE")
         app.Ui(Sub()
                    blnInicialization = True
                    prSetting_DefaultLoad_SW()
                    prFormControl_MySetting()
                    blnInicialization = False
                End Sub)
-        Assert.Equal(3D, app.Ui(Function() numModeCurrent_Order.Value))
+        Assert.Equal({"3", "SQUARE"}, app.Ui(Function() {numModeCurrent_Order.Value.ToString, cboxModeCurrent_SignalShape.Text}))
         app.Ui(Sub() numModeCurrent_Order.Value = dOld)
+        app.Ui(Sub() cboxModeCurrent_SignalShape.Text = "SINE")
         app.Ui(Sub() app.Form.mnuMenu_Setting_DefaultSettingSW.PerformClick())
         Assert.Contains("save setting as default - SW", LogText())
     End Sub

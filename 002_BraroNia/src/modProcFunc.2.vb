@@ -222,10 +222,10 @@ Partial Module modProcFunc
             cboxCalculatorCurrentDCStep_Output.SelectedIndex = My.MySettings.Default.cnstCalculatorCurrentDCOutput_Step_Setting
             numCalculatorCurrentDCValue_Output.Increment = cboxCalculatorCurrentDCStep_Output.Text
 
-            ' Both shape lists use the same setting and are selected by text rather than index, so
-            ' the setting holds the item text itself.
+            ' Both shape lists are selected by text rather than index, so each setting holds the
+            ' item text itself.
             cboxModeSignal_SignalShape.Text = My.MySettings.Default.cnstSignalSignalShape_Setting
-            cboxModeCurrent_SignalShape.Text = My.MySettings.Default.cnstSignalSignalShape_Setting
+            cboxModeCurrent_SignalShape.Text = My.MySettings.Default.cnstCurrentSignalShape_Setting
             ' This assignment sets the final increment for both frequency fields. It gives the
             ' same result as above only while the two step lists hold the same items.
             cboxModeSignalStep_Frequency.SelectedIndex = My.MySettings.Default.cnstSignalFrequency_Step_Setting
