@@ -78,7 +78,7 @@ Public Class SettingTests
         Dim sLog As String = LogText()
         Assert.Contains("menu: Settings - Default files", sLog)
         ' explorer.exe isn't here: Process.Start throws and the error is logged
-        Assert.Contains("Cannot find the specified file", sLog)
+        Assert.Contains("prConfiguration_FolderOpen" & Environment.NewLine & "Cannot find the specified file", sLog)
     End Sub
 
     <Fact>

@@ -169,7 +169,7 @@ Partial Module modProcFunc
             End If
         Catch ex As Exception
             Call prError_Information()
-            Call prError_Message("modProcFunc - prConfiguration_FileDefault", ex.Message & ex.StackTrace)
+            Call prError_Message("modProcFunc - prConfiguration_FolderOpen", ex.Message & ex.StackTrace)
         End Try
     End Sub
     ''' <summary>
