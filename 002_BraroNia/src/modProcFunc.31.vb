@@ -143,6 +143,10 @@ Partial Module modProcFunc
             chrtSpeedAcc.Series("SpeedAcc").Points.AddXY(arrHardware_Speed_Exponential(k).sAxisX_Time, arrHardware_Speed_Exponential(k).sAxisY_Value)
         Next
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal_Speed_Acceleration", ex.Message & ex.StackTrace)
+        End Try
 
         Catch ex As Exception
             prError_Information()
