@@ -147,11 +147,6 @@ Partial Module modProcFunc
             prError_Information()
             prError_Message("modProcFunc - prShowSignal_Speed_Acceleration", ex.Message & ex.StackTrace)
         End Try
-
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowSignal_Speed_Acceleration", ex.Message & ex.StackTrace)
-        End Try
     End Sub
 
     '------------------------------------------------------------------------------------------ prShowSignal_SignalDC
