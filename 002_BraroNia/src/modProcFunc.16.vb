@@ -151,7 +151,7 @@ Partial Module modProcFunc
         Select Case cboxRampSetup_Type.Text
             Case My.Resources.resLanguageResource.ModeRampSetup_Input_Vibration
                 For cnt1 = 0 To count - 1
-                    SVvalue = fnValuesCheck_ModeSignal(numRampSetup_Sensitivity.Value, arrValue(cnt1), numRampSetup_Frequency.Value, cboxRampSetup_Input.SelectedIndex + 1, cboxRampSetup_Output.SelectedIndex + 1)
+                    SVvalue = fnValuesCheck_ModeSignal(numRampSetup_Sensitivity.Value, arrValue(cnt1), numRampSetup_Frequency.Value, cboxRampSetup_Input.SelectedIndex, cboxRampSetup_Output.SelectedIndex)
 
                     ' Ramp steps are 1-based, so array slot cnt1 goes to step cnt1 + 1.
                     arrRampConfiguration(cnt1 + 1).sSignalActive = True

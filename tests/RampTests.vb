@@ -1,0 +1,42 @@
+Imports BraroNia
+
+<Collection("BraroNia")>
+Public Class RampTests
+    Private ReadOnly app As BraroNiaApp
+
+    Public Sub New(a As BraroNiaApp)
+        app = a
+    End Sub
+
+    <Fact>
+    Public Sub Ramp_SetupBuildsStepsAndStartSendsThemIntoTheSignalMode()
+        app.Ui(Sub() app.Form.mnuMenu_Ramp.PerformClick())
+        Assert.True(app.Ui(Function() blnRampShow And gboxRampConfiguration.Visible))
+        'The ramp setup tab is taken off at start (prInitialization): its Create handler is run directly
+        app.Ui(Sub()
+                   cboxRampSetup_Sensor.SelectedIndex = 2                                'PR6423: 8 mV/μm, P-P
+                   cboxRampSetup_Type.SelectedIndex = 1
+                   cboxRampSetup_Type.SelectedIndex = 0                                  'vibration, 0 ... 125 μm
+                   prRampSetup_Create(btnRampSetup_Create, EventArgs.Empty)
+               End Sub)
+        Assert.Equal({"8", "mV / μm", "P-P [μm]", "P-P [μm]"}, app.Ui(Function() {numRampSetup_Sensitivity.Value.ToString("0"), cboxRampSetup_Input.Text, cboxRampSetup_Output.Text, lblRampSetupUnit_Value.Text}))
+        Dim arrAmplitude As Single() = app.Ui(Function() Enumerable.Range(1, CInt(numRampConfiguration_StepTotal.Value)).Select(Function(i) arrRampConfiguration(i).sSignalAmplitude).ToArray())
+        Assert.Contains(500.0F, arrAmplitude)                                                 '8 mV/μm * 125 μm P-P / 2
+
+        app.Ui(Sub()
+                   prAdministrator_EnableAll()                                            'no device: admin mode sends nowhere
+                   numRampConfiguration_TimeStep.Value = numRampConfiguration_TimeStep.Minimum
+                   btnRampConfiguration_Start.PerformClick()
+               End Sub)
+        Assert.Equal(CDec(arrAmplitude(0)), app.Ui(Function() numModeSignal_Amplitude.Value))
+        Threading.Thread.Sleep(1500)
+        'Basic ramp: evenly from the first to the last step (0 ... 1000 mV in 7 steps)
+        Assert.Equal({2D, Math.Round(CDec(arrAmplitude.Last / (arrAmplitude.Length - 1)), 1)}, app.Ui(Function() {CDec(iRampConfiguration.sStepPosition), numModeSignal_Amplitude.Value}))
+        app.Ui(Sub()
+                   btnRampConfiguration_Stop.PerformClick()
+                   prAdministrator_DisableAll()
+                   app.Form.mnuMenu_Ramp.PerformClick()
+               End Sub)
+        Assert.False(app.Ui(Function() blnRampActive Or blnRampShow))
+    End Sub
+End Class
