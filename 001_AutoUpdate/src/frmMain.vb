@@ -123,7 +123,8 @@ Public Class frmMain
             End If
 
             'load app end=close me
-            Process.Start(strApplicationDirectory & "\" & strApplication)
+            ' Path.Combine, not "\": Mono reads no .config (binding redirects) of an exe started by a "\" path.
+            Process.Start(IO.Path.Combine(strApplicationDirectory, strApplication))
             ' Closing the main form ends this helper, since shutdown follows the main form.
             Me.Close()
 

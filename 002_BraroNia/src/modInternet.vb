@@ -534,7 +534,7 @@ Module modInternet
             blnApplicationUpdate_ResultUnZIP = False
 
             'setup / exe - select
-            If My.Computer.FileSystem.FileExists(cnstApplicationPath & "\Ionic.Zip.Reduced.dll") Then
+            If My.Computer.FileSystem.FileExists(cnstApplicationPath & "\DotNetZip.dll") Then
                 'setup - DLLs
                 If frmDownload.rbtnDownloadSetup.Checked = True Then strDownload_FileName = "setup_BraroNia_FG320.zip"
                 If frmDownload.rbtnDownloadEXE.Checked = True Then strDownload_FileName = "EXE_BraroNia_FG320.zip"
@@ -994,15 +994,16 @@ Module modInternet
                         'variable - parameters
                         'PRM_1 = Path_Application
                         'PRM_2 = FileName_Application
-                        'PRM_3 = Path_Actualizace
-                        'PRM_4 = FileName_Actualizace
-                        'PRM_5 = New_Version_Actualizace
+                        'PRM_3 = FileName_Actualizace (in Path_Application\Update)
+                        'PRM_4 = Name_Application
 
                         'application - ... download application update
                         If .FileExists(cnstApplicationPath & "\AutoUpdate.exe") Then
                             frmMain.COMPort.Close()
+                            'application - update file ... into folder update, AutoUpdate takes it from there
+                            .CopyFile(strDownload_Folder & "\" & strFileName, cnstApplicationPath & "\update\" & strFileName, True)
                             'application - updater start
-                            Process.Start(cnstApplicationPath & "\AutoUpdate.exe", """DIR_APP=" & cnstApplicationPath & """" & " """ & "APP=" & strPath_Current & """" & " """ & "DIR_UPDATE=" & strDownload_Folder & """" & " """ & "APP_UPDATE=" & strFileName & """" & " """ & "APP_VER=" & strNewVersion_Temp & """" & " """ & "NAME=" & My.Application.Info.AssemblyName & """")        'application - close
+                            Process.Start(cnstApplicationPath & "\AutoUpdate.exe", """DIR=" & cnstApplicationPath & """" & " """ & "APP=" & strPath_Current & """" & " """ & "UPDATE=" & strFileName & """" & " """ & "NAME=" & My.Application.Info.AssemblyName & """")        'application - close
                             frmMain.Close()
                         Else
                             'logging - write
