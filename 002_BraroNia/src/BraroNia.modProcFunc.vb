@@ -172,6 +172,7 @@ Partial Module modProcFunc
         Dim idx As Integer
 
         ' Chart formatting
+        Try
         chrtAdministration_UserFunction.BackColor = cnstFormColorBackground_Chart
 
         ' As with the current chart, later lookups use the name "Signal", so any area that already
@@ -181,7 +182,7 @@ Partial Module modProcFunc
         End If
 
         If (chrtAdministration_UserFunction.Titles.Count = 0) Then
-            chrtAdministration_UserFunction.Titles.Add("Title")
+            chrtAdministration_UserFunction.Titles.Add(New DataVisualization.Charting.Title("Title"))
         End If
 
         chrtAdministration_UserFunction.Titles(0).Text = txtHardware_UserFunction
@@ -257,6 +258,10 @@ Partial Module modProcFunc
             chrtAdministration_UserFunction.Series("Signal").Points.AddY(arrSignalUserFunction(idx))
         Next
 
+        Catch ex As Exception
+            prError_Information()
+            prError_Message("modProcFunc - prShowSignal_UserFunction", ex.Message & ex.StackTrace)
+        End Try
     End Sub
 
 End Module

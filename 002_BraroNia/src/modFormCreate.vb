@@ -448,6 +448,7 @@ Partial Module modForm
             'Handlers - administration
             AddHandler btnAdministration_SerialNumber.Click, AddressOf prHardware_SerialNumber_Change
             AddHandler btnAdministration_DefaultFunction.Click, AddressOf prDefaultFunction_Reset
+            AddHandler btnAdministration_FactoryReset.Click, AddressOf prHardware_FactoryReset
             AddHandler btnAdministration_Calibration.Click, AddressOf prHardware_Calibration_Change
             AddHandler btnAdministration_Calibration_Reset.Click, AddressOf prHardware_Calibration_Change
             AddHandler btnAdministration_UserFunction_Default.Click, AddressOf prHardware_UserFunction_Default

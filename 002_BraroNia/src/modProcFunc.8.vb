@@ -260,6 +260,18 @@ Partial Module modProcFunc
 
     End Sub
 
+    ''' <summary>
+    ''' Factory reset (FR), then the default function and the calibration are read back.
+    ''' </summary>
+    Public Sub prHardware_FactoryReset()
+
+        prSendData(cnstHardwareCommand_FactoryReset)
+        prHardware_DefaultFunction_Read()
+        prHardware_Calibration_Read()
+        prHardware_Information()
+
+    End Sub
+
     Public Sub prFirmware_FileOpen()
         Try
 
