@@ -16,6 +16,7 @@ Public Class FG320Device
         File.Delete(sLog)
         Dim sExe As String = Path.Combine(Path.GetDirectoryName(GetType(FG320Device).Assembly.Location), "FG320.exe")
         p = Process.Start(New ProcessStartInfo("mono", """" & sExe & """ " & Port & " " & sLog) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        p.BeginOutputReadLine()
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() p.Kill()
         Assert.True(WaitFor(Function() File.Exists(sLog) AndAlso File.ReadAllText(sLog).Contains("stand-in on")))
     End Sub
