@@ -34,7 +34,6 @@ Public Class frmDownload
             ' Kept at 100 so progress percentages can be written straight to the bar.
             pbarUpdateProgress.Maximum = 100
             pbarUpdateProgress.Value = pbarUpdateProgress.Minimum
-            lblDownloadUpdateProgress_Type.Text = ""
             lblDownloadUpdateProgress_Value.Text = ""
 
             'Update Detection - Update all the new version, any Administrator Mode and Special H/W Function detection
