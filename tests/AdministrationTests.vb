@@ -17,17 +17,6 @@ Public Class AdministrationTests
         dev = a.Device
     End Sub
 
-    ' As the user: Scan, pick the port, Open (as DeviceTests).
-    Private Sub prConnect()
-        app.Ui(Sub()
-                   btnCOMPort_Scan.PerformClick()
-                   cboxCOMPort.Text = dev.Port
-                   dev.Mark()
-                   btnCOMPort_Open.PerformClick()
-               End Sub)
-        Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() iHardwareStatus = 5)))
-    End Sub
-
     ' Opens the (modal) administration window from the menu on the page with the tag.
     Private Function fnAdministration(sTag As String) As frmAdministration
         app.Form.BeginInvoke(Sub() app.Form.mnuMenu_Setting_Administration.PerformClick())
@@ -76,7 +65,7 @@ Public Class AdministrationTests
 
     <Fact>
     Public Sub Hardware_ChangesTheSerialNumberResetsAndSetsTheDefaultFunction()
-        prConnect()
+        app.Connect()
         Dim f As frmAdministration = fnAdministration("HARDWARE")
         Try
             app.Ui(Sub() txtAdministration_SerialNumber.Text = "99130001")
@@ -101,7 +90,7 @@ Public Class AdministrationTests
 
     <Fact>
     Public Sub Calibration_SetsAndResetsTheCoefficients()
-        prConnect()
+        app.Connect()
         Dim f As frmAdministration = fnAdministration("CALIBRATION")
         Try
             app.Ui(Sub()
@@ -146,7 +135,7 @@ Public Class AdministrationTests
         File.WriteAllBytes(sFile, Enumerable.Range(0, 300).Select(Function(i) CByte(i Mod 256)).ToArray())
         File.Delete(Path.Combine(sVendor, "Firmware", sName))
         app.Ui(Sub() prFTP_UploadFile(BraroNia.My.MySettings.Default.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", Path.GetTempPath(), sName, "/data/_software/FW", sName))
-        prConnect()
+        app.Connect()
         Dim f As frmAdministration = fnAdministration("FIRMWARE")
         Try
             app.Ui(Sub() btnAdministration_Firmware_GetList.PerformClick())
@@ -173,7 +162,7 @@ Public Class AdministrationTests
 
     <Fact>
     Public Sub Command_SendsAPresetOrFreeTextAndShowsTheReply()
-        prConnect()
+        app.Connect()
         Dim f As frmAdministration = fnAdministration("COMMAND")
         Try
             app.Ui(Sub() cboxAdministration_Command.SelectedItem = "CALIBRATION - READ")

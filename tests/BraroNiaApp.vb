@@ -1,3 +1,4 @@
+Imports BraroNia
 Imports System.Threading
 Imports System.Windows.Forms
 
@@ -38,6 +39,19 @@ Public Class BraroNiaApp
                a()
                Return Nothing
            End Function)
+    End Sub
+
+    ''' <summary>As the user: Scan, pick the stand-in's port, Open; the timer then enables the inputs (status 5).</summary>
+    Public Sub Connect(Optional tab As TabPage = Nothing)
+        Ui(Sub()
+               If tab IsNot Nothing Then Form.tabHardwareMode.SelectedTab = tab
+               btnCOMPort_Scan.PerformClick()
+               Assert.Contains(Device.Port, cboxCOMPort.Items.Cast(Of Object).Select(Function(o) o.ToString()))
+               cboxCOMPort.Text = Device.Port
+               Device.Mark()
+               btnCOMPort_Open.PerformClick()
+           End Sub)
+        Assert.True(FG320Device.WaitFor(Function() Ui(Function() iHardwareStatus = 5)))
     End Sub
 
     Public ReadOnly Property AppDir As String

@@ -14,19 +14,6 @@ Public Class DeviceTests
         dev = a.Device
     End Sub
 
-    ' As the user: Scan, pick the port, Open; the timer then enables the inputs (status 5).
-    Private Sub prConnect(tab As TabPage)
-        app.Ui(Sub()
-                   app.Form.tabHardwareMode.SelectedTab = tab
-                   btnCOMPort_Scan.PerformClick()
-                   Assert.Contains(dev.Port, cboxCOMPort.Items.Cast(Of Object).Select(Function(o) o.ToString()))
-                   cboxCOMPort.Text = dev.Port
-                   dev.Mark()
-                   btnCOMPort_Open.PerformClick()
-               End Sub)
-        Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() iHardwareStatus = 5)))
-    End Sub
-
     Private Sub prDisconnect()
         app.Ui(Sub()
                    btnCOMPort_Close.PerformClick()
@@ -36,7 +23,7 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub Connect_IdentifiesTheGeneratorAndSendsTheTabsMode()
-        prConnect(app.Form.tabHardwareMode_Signal)
+        app.Connect(app.Form.tabHardwareMode_Signal)
         Try
             Assert.Equal({"??", "RE", "RC", "RA"}, dev.Received().Take(4).ToArray())
             Assert.StartsWith("SI 1000 ", dev.Command("SI"))
@@ -77,7 +64,7 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub SignalMode_SendsEachChangeOfShapeAndValues()
-        prConnect(app.Form.tabHardwareMode_Signal)
+        app.Connect(app.Form.tabHardwareMode_Signal)
         Try
             app.Ui(Sub() cboxModeSignal_SignalShape.SelectedIndex = 2)
             dev.Command("SQ ")
@@ -96,8 +83,25 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub SpeedMode_SendsTheFrequencyOrSpeedAndTeeth()
+        app.Connect(app.Form.tabHardwareMode_Speed)
+        Try
+            Assert.StartsWith("SD ", dev.Command("SD"))
+            app.Ui(Sub()
+                       rbtnModeSpeed_SpeedTeeth.Checked = True
+                       numModeSpeed_Teeth.Value = 2
+                       numModeSpeed_Speed.Value = 600
+                   End Sub)
+            Assert.Equal("SD 2000", dev.Command("SD 2000"))
+        Finally
+            app.Ui(Sub() rbtnModeSpeed_Frequency.Checked = True)
+            prDisconnect()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SpeedRamp_SendsStartThenStopSpeedWithTheRampTimeAndRunsItsTimer()
-        prConnect(app.Form.tabHardwareMode_Speed)
+        app.Connect(app.Form.tabHardwareMode_Speed)
         Try
             app.Ui(Sub()
                        rbtnHardware_RampTime_Exponential.Checked = True
@@ -122,7 +126,7 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub CurrentModes_SendTheDCCurrentAndTheCurrentWithItsTypeAndShape()
-        prConnect(app.Form.tabHardwareMode_CurrentDC)
+        app.Connect(app.Form.tabHardwareMode_CurrentDC)
         Try
             Assert.StartsWith("IO 0 0 ", dev.Command("IO 0 0"))
             app.Ui(Sub()
@@ -140,7 +144,7 @@ Public Class DeviceTests
 
     <Fact>
     Public Sub Hardware_SendsWatchdogPeriodRampTimeAndSavesTheDefault()
-        prConnect(app.Form.tabHardware)
+        app.Connect(app.Form.tabHardware)
         Try
             app.Ui(Sub()
                        numHardware_WatchDog.Value = numHardware_WatchDog.Minimum + 1
