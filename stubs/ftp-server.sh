@@ -11,15 +11,9 @@ command -v vsftpd >/dev/null && command -v openssl >/dev/null && command -v upda
     { apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q vsftpd openssl ca-certificates; }
 mkdir -p $D $ROOT/data/_software/FW $ROOT/data/_software/SW /var/run/vsftpd/empty
 
-# certificate for 127.0.0.1 / localhost, trusted by the system CA store and Mono
-# (DNS:127.0.0.1 too: Mono's TLS matches the host name only against DNS names)
-if [ ! -f $D/ftp.pem ]; then
-    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=localhost \
-        -addext "subjectAltName=IP:127.0.0.1,DNS:127.0.0.1,DNS:localhost" -keyout $D/ftp.key -out $D/ftp.pem 2>/dev/null
-    cp $D/ftp.pem /usr/local/share/ca-certificates/braronia-ftp.crt
-    update-ca-certificates >/dev/null 2>&1
-    if command -v cert-sync >/dev/null; then cert-sync --quiet /etc/ssl/certs/ca-certificates.crt; fi
-fi
+# certificate for 127.0.0.1 / localhost (DNS:127.0.0.1 too, for Mono)
+. "$(dirname "$0")/cert.sh"
+cert $D/ftp localhost IP:127.0.0.1,DNS:127.0.0.1,DNS:localhost
 
 # user and password as the code passes them
 id ftp_user >/dev/null 2>&1 || useradd -M -d $ROOT -s /bin/sh ftp_user

@@ -21,14 +21,9 @@ mkdir -p $D $WWW/SW
 # host names -> 127.0.0.1
 grep -q "vendor-site.example" /etc/hosts || echo "127.0.0.1 $HOSTS" >> /etc/hosts
 
-# certificate for the host names, trusted by the system CA store and Mono (DNS names: Mono matches only those)
-if [ ! -f $D/www.pem ]; then
-    openssl req -x509 -newkey rsa:2048 -nodes -days 3650 -subj /CN=www.vendor-site.example \
-        -addext "subjectAltName=$(echo DNS:${HOSTS// /,DNS:})" -keyout $D/www.key -out $D/www.pem 2>/dev/null
-    cp $D/www.pem /usr/local/share/ca-certificates/braronia-update.crt
-    update-ca-certificates >/dev/null 2>&1
-    if command -v cert-sync >/dev/null; then cert-sync --quiet /etc/ssl/certs/ca-certificates.crt; fi
-fi
+# certificate for the host names
+. stubs/cert.sh
+cert $D/www www.vendor-site.example "$(echo DNS:${HOSTS// /,DNS:})"
 
 # files: version.xml and the packages (ZipCrypto with the code's password, which DotNetZip reads)
 cp stubs/update/version.xml $WWW/SW/version.xml
