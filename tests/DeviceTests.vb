@@ -83,6 +83,29 @@ Public Class DeviceTests
     End Sub
 
     <Fact>
+    Public Sub SignalOverview_ChartsTheSignalModesCurve()
+        app.Connect(app.Form.tabHardwareMode_Signal)
+        Try
+            For Each dAmplitude As Decimal In {400D, 700D}
+                Dim dY As Double() = app.Ui(Function()
+                                                numModeSignal_Amplitude.Value = dAmplitude
+                                                app.Form.tabHardwareMode.SelectedTab = app.Form.tabSignalOverview
+                                                Dim d As Double() = chrtSignalOverview.Series("Signal").Points.Select(Function(p) p.YValues(0)).ToArray()
+                                                app.Form.tabHardwareMode.SelectedTab = app.Form.tabHardwareMode_Signal
+                                                Return d
+                                            End Function)
+                Dim dOffset As Double = app.Ui(Function() CDbl(numModeSignal_DCOffset.Value))
+                Assert.Equal(1501, dY.Length)
+                Assert.Equal(dOffset + dAmplitude / 1000, dY.Max(), 6)
+                Assert.Equal(dOffset - dAmplitude / 1000, dY.Min(), 6)
+            Next
+        Finally
+            app.Ui(Sub() numModeSignal_Amplitude.Value = 400)
+            prDisconnect()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub SpeedMode_SendsTheFrequencyOrSpeedAndTeeth()
         app.Connect(app.Form.tabHardwareMode_Speed)
         Try

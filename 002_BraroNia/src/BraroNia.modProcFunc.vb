@@ -15,7 +15,6 @@ Partial Module modProcFunc
 
 
         ' Chart formatting
-        Try
         chrtCurrentDC.BackColor = cnstFormColorBackground_Chart
 
         ' An area is added only when none exists. Every later lookup uses the name "CurrentDC", so
@@ -25,7 +24,7 @@ Partial Module modProcFunc
         End If
 
         If (chrtCurrentDC.Titles.Count = 0) Then
-            chrtCurrentDC.Titles.Add(New DataVisualization.Charting.Title("Title"))
+            chrtCurrentDC.Titles.Add("Title")
         End If
 
         chrtCurrentDC.Titles(0).Text = ""
@@ -163,10 +162,6 @@ Partial Module modProcFunc
             chrtCurrentDC.Series("Value").Points.AddXY(idx, Convert.ToDouble(CDec(lblCalculatorCurrentDCValuePercentageInfo_Output.Text)))
         Next
 
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowSignal_CurrentDC", ex.Message & ex.StackTrace)
-        End Try
     End Sub
 
     ''' <summary>
@@ -177,7 +172,6 @@ Partial Module modProcFunc
         Dim idx As Integer
 
         ' Chart formatting
-        Try
         chrtAdministration_UserFunction.BackColor = cnstFormColorBackground_Chart
 
         ' As with the current chart, later lookups use the name "Signal", so any area that already
@@ -187,7 +181,7 @@ Partial Module modProcFunc
         End If
 
         If (chrtAdministration_UserFunction.Titles.Count = 0) Then
-            chrtAdministration_UserFunction.Titles.Add(New DataVisualization.Charting.Title("Title"))
+            chrtAdministration_UserFunction.Titles.Add("Title")
         End If
 
         chrtAdministration_UserFunction.Titles(0).Text = txtHardware_UserFunction
@@ -263,10 +257,6 @@ Partial Module modProcFunc
             chrtAdministration_UserFunction.Series("Signal").Points.AddY(arrSignalUserFunction(idx))
         Next
 
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowSignal_UserFunction", ex.Message & ex.StackTrace)
-        End Try
     End Sub
 
 End Module

@@ -37,7 +37,6 @@ Partial Module modProcFunc
 
         ' Only "SIGNAL" and "CURRENT" draw anything. Any other mode leaves the chart exactly as
         ' the last call left it.
-        Try
         Select Case txtHardwareMode
             Case "SIGNAL"
                 ' The voltage Y axis spans two amplitudes on each side of the offset, with a grid
@@ -58,7 +57,7 @@ Partial Module modProcFunc
 
                     'Create Title for Signal Overview Chart
                     If .Titles.Count = 0 Then
-                        .Titles.Add(New DataVisualization.Charting.Title("Title"))
+                        .Titles.Add("Title")
                     End If
                     ' The title is set to the user function name only when the shape is the user
                     ' signal. In every other case it is reset to empty, so a name from an earlier
@@ -456,7 +455,7 @@ Partial Module modProcFunc
 
                     'Create Title for Signal Overview Chart
                     If .Titles.Count = 0 Then
-                        .Titles.Add(New DataVisualization.Charting.Title("Title"))
+                        .Titles.Add("Title")
                     End If
                     ' Current mode takes its shape from genCurrentSignalShape, so the title
                     ' follows that setting and not the voltage shape.
@@ -807,10 +806,6 @@ Partial Module modProcFunc
                 Exit Sub
         End Select
 
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowSignal", ex.Message & ex.StackTrace)
-        End Try
     End Sub
 
 

@@ -25,7 +25,6 @@ Partial Module modProcFunc
         Dim iStart As UInt32
         Dim iStop As UInt32
         Dim str_SpeedAcc As String = ""
-        Try
 
 
         ' Order the two ramp speeds so the Y axis minimum is never above its maximum. A falling
@@ -45,7 +44,7 @@ Partial Module modProcFunc
         If chrtSpeedAcc.ChartAreas.Count = 0 Then chrtSpeedAcc.ChartAreas.Add("SpeedAcc")
         ' The chart area and title are created only on the first call and reused afterwards. The
         ' area name used throughout below must match the one added here.
-        If chrtSpeedAcc.Titles.Count = 0 Then chrtSpeedAcc.Titles.Add(New DataVisualization.Charting.Title("Title"))
+        If chrtSpeedAcc.Titles.Count = 0 Then chrtSpeedAcc.Titles.Add("Title")
 
         chrtSpeedAcc.Titles(0).Text = ""
         ' The title is docked to the chart area by name, so this string must match the area name.
@@ -143,10 +142,7 @@ Partial Module modProcFunc
             chrtSpeedAcc.Series("SpeedAcc").Points.AddXY(arrHardware_Speed_Exponential(k).sAxisX_Time, arrHardware_Speed_Exponential(k).sAxisY_Value)
         Next
 
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowSignal_Speed_Acceleration", ex.Message & ex.StackTrace)
-        End Try
+
     End Sub
 
     '------------------------------------------------------------------------------------------ prShowSignal_SignalDC
@@ -163,7 +159,7 @@ Partial Module modProcFunc
         If chrtSignalDC.ChartAreas.Count = 0 Then chrtSignalDC.ChartAreas.Add("SignalDC")
         ' The chart area and title are created only on the first call and reused afterwards. The
         ' area name used throughout below must match the one added here.
-        If chrtSignalDC.Titles.Count = 0 Then chrtSignalDC.Titles.Add(New DataVisualization.Charting.Title("Title"))
+        If chrtSignalDC.Titles.Count = 0 Then chrtSignalDC.Titles.Add("Title")
         chrtSignalDC.Titles(0).Text = ""
         chrtSignalDC.Titles(0).DockedToChartArea = "SignalDC"
         chrtSignalDC.Titles(0).Font = New Font(chrtSignalDC.Font.FontFamily, 12, FontStyle.Regular)

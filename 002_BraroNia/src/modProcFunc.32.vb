@@ -24,7 +24,6 @@ Partial Module modProcFunc
 
         Dim iSignal As Integer
 
-        Try
         Select Case txtHardwareMode
             Case "SIGNAL"
                 ' Steps are read from index 1 up to the step count in the form, so the array needs
@@ -131,7 +130,7 @@ Partial Module modProcFunc
             ' The area and title are created once and then reused. Later lines look the area up by
             ' the name "Ramp", so both names must stay the same.
             If .ChartAreas.Count = 0 Then .ChartAreas.Add("Ramp")
-            If .Titles.Count = 0 Then .Titles.Add(New Title("Title"))
+            If .Titles.Count = 0 Then .Titles.Add("Title")
             ' The title shows the user function name only for the user signal shape and is cleared
             ' otherwise, so an earlier name does not linger.
             If genSignalSignalShape = My.Settings.cnstSignalShape_UserSignal Then
@@ -176,10 +175,10 @@ Partial Module modProcFunc
             .Series("Signal_3").BorderWidth = 3
             .Series("Signal_4").BorderWidth = 3
             If .Legends.Count Then .Legends.Clear()
-            .Legends.Add(New Legend("Signal_1"))
-            .Legends.Add(New Legend("Signal_2"))
-            .Legends.Add(New Legend("Signal_3"))
-            .Legends.Add(New Legend("Signal_4"))
+            .Legends.Add("Signal_1")
+            .Legends.Add("Signal_2")
+            .Legends.Add("Signal_3")
+            .Legends.Add("Signal_4")
             .ChartAreas("Ramp").AxisX.Title = "T"
             .ChartAreas("Ramp").AxisX.LineColor = cnstFormColor_Chart_Text
             .ChartAreas("Ramp").AxisX.TitleForeColor = cnstFormColor_Chart_Text
@@ -328,10 +327,6 @@ Partial Module modProcFunc
                 Next
 
         End Select
-        Catch ex As Exception
-            prError_Information()
-            prError_Message("modProcFunc - prShowRamp", ex.Message & ex.StackTrace)
-        End Try
     End Sub
 
 #End Region
