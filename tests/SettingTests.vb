@@ -13,6 +13,13 @@ Public Class SettingTests
         Return File.ReadAllText(Path.Combine(app.AppDir, "Log", "BraroNia_log_" & Date.Now.ToString("yyyyMMdd") & ".txt"))
     End Function
 
+    ''' <summary>Waits for the line a stand-in started by the program (stubs/) writes to its log beside the exe.</summary>
+    Private Function StandInLog(sName As String) As String
+        Dim sFile As String = Path.Combine(app.AppDir, sName & ".log")
+        Assert.True(FG320Device.WaitFor(Function() File.Exists(sFile) AndAlso File.ReadAllText(sFile).EndsWith(vbLf)), sName & " wrote nothing")
+        Return File.ReadAllText(sFile)
+    End Function
+
     ''' <summary>Clicks an item whose handler opens a modal form, waits for that form, reads it and closes it.</summary>
     Private Function ShowModal(Of TForm As Form)(item As ToolStripItem, read As Func(Of TForm, String)) As String
         app.Form.BeginInvoke(New Action(AddressOf item.PerformClick))
@@ -66,6 +73,7 @@ Public Class SettingTests
 
     <Fact>
     Public Sub DefaultFiles_ChecksBoxesAndOpensTheFolders()
+        File.Delete(Path.Combine(app.AppDir, "explorer.log"))
         Dim sText As String = ShowModal(Of frmConfiguration)(app.Form.mnuMenu_Setting_DefaultFiles, Function(f)
                                                                                                       chkboxConfiguration_DefaultFileSensor.Checked = True
                                                                                                       btnConfiguration_Folder_Log.PerformClick()
@@ -75,10 +83,8 @@ Public Class SettingTests
         Assert.Equal(1, BraroNia.My.Settings.cnstApplication_Default_Sensor)
         app.Ui(Sub() chkboxConfiguration_DefaultFileSensor.Checked = False)
         Assert.Equal(0, BraroNia.My.Settings.cnstApplication_Default_Sensor)
-        Dim sLog As String = LogText()
-        Assert.Contains("menu: Settings - Default files", sLog)
-        ' explorer.exe isn't here: Process.Start throws and the error is logged
-        Assert.Contains("prConfiguration_FolderOpen" & Environment.NewLine & "Cannot find the specified file", sLog)
+        Assert.Contains("menu: Settings - Default files", LogText())
+        Assert.Contains(" folder " & app.AppDir & "\Log: BraroNia_log_", StandInLog("explorer"))
     End Sub
 
     <Fact>
@@ -93,11 +99,12 @@ Public Class SettingTests
 
     <Fact>
     Public Sub HelpAboutAndTray()
-        app.Ui(Sub() app.Form.mnuMenu_Help.PerformClick())
-        Assert.Contains("menu Help - help file open EN", LogText())
         Assert.Equal(BraroNia.My.Application.Info.ProductName & vbNewLine & Application.ProductVersion, ShowModal(Of frmAbout)(app.Form.mnuMenu_About, Function(f) f.Controls("lblAbout").Text))
         app.Ui(Sub() app.Form.mnuMenuContext_ModeSpeed.PerformClick())
         Assert.Same(app.Ui(Function() app.Form.tabHardwareMode_Speed), app.Ui(Function() app.Form.tabHardwareMode.SelectedTab))
         app.Ui(Sub() app.Form.mnuMenuContext_ModeSignal.PerformClick())
+        File.Delete(Path.Combine(app.AppDir, "AcroRd32.log"))
+        app.Ui(Sub() app.Form.mnuMenu_Help.PerformClick())
+        Assert.Contains(" open " & Path.Combine(app.AppDir, "MAN_FG320_EN.pdf") & " page 6 zoom 100 (file exists)", StandInLog("AcroRd32"))
     End Sub
 End Class

@@ -343,14 +343,14 @@ Partial Public Class frmMain
                         ' arguments carry zoom=100&page=8.
                         Dim p As New Process
                         p.StartInfo.FileName = "AcroRd32.exe"
-                        p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}", strZoom.ToString, strPage.ToString, strHelp)
+                        p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}""", strZoom.ToString, strPage.ToString, strHelp)
                         p.Start()
 
                     Catch ex2 As Exception
                         Try
                             Dim p As New Process
                             p.StartInfo.FileName = "Acrobat.exe"
-                            p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}", strZoom.ToString, strPage.ToString, strHelp)
+                            p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}""", strZoom.ToString, strPage.ToString, strHelp)
                             p.Start()
                         Catch ex3 As Exception
                             ' This last option opens the file by its association, without page or
@@ -380,14 +380,14 @@ Partial Public Class frmMain
 
                         Dim p As New Process
                         p.StartInfo.FileName = "AcroRd32.exe"
-                        p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}", strZoom.ToString, strPage.ToString, strHelp)
+                        p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}""", strZoom.ToString, strPage.ToString, strHelp)
                         p.Start()
 
                     Catch ex2 As Exception
                         Try
                             Dim p As New Process
                             p.StartInfo.FileName = "Acrobat.exe"
-                            p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}", strZoom.ToString, strPage.ToString, strHelp)
+                            p.StartInfo.Arguments = String.Format("/A ""zoom={0}&page={1}=OpenActions"" /n ""{2}""", strZoom.ToString, strPage.ToString, strHelp)
                             p.Start()
                         Catch ex3 As Exception
                             Process.Start(cnstApplicationPath & "\" & strHelp)

@@ -161,10 +161,10 @@ Partial Module modProcFunc
         Try
             If tSender.Contains("Configuration") And tSender.Contains("Folder") Then
                 If tSender.EndsWith("Configuration") Then
-                    Process.Start("explorer.exe", lblConfiguration_FolderConfiguration_Value.Text)
+                    Process.Start("explorer.exe", """" & lblConfiguration_FolderConfiguration_Value.Text & """")
                 End If
                 If tSender.EndsWith("Log") Then
-                    Process.Start("explorer.exe", lblConfiguration_FolderLog_Value.Text)
+                    Process.Start("explorer.exe", """" & lblConfiguration_FolderLog_Value.Text & """")
                 End If
             End If
         Catch ex As Exception
