@@ -32,20 +32,6 @@ Public Class AdministrationTests
         Return f
     End Function
 
-    ' Answers the message box that the program shows and returns its text.
-    Private Function fnAnswer(r As DialogResult) As String
-        Dim f As Form = Nothing
-        Assert.True(FG320Device.WaitFor(Function()
-                                            f = app.Ui(Function() Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(o) o.GetType().Name = "MessageBoxForm" And o.Visible))
-                                            Return f IsNot Nothing
-                                        End Function), "no message box")
-        Return app.Ui(Function()
-                          Dim s As String = f.GetType().GetField("msgbox_text", flags).GetValue(f)
-                          CType(f.GetType().GetField("buttons", flags).GetValue(f), Button()).First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = r.ToString()).PerformClick()
-                          Return s
-                      End Function)
-    End Function
-
     ' Types the file name into the program's open-file dialog and clicks Open.
     Private Sub prOpenFile(sFile As String)
         Dim dlg As OpenFileDialog = app.Ui(Function() app.Form.dlgOpenFile)
@@ -70,11 +56,11 @@ Public Class AdministrationTests
         Try
             app.Ui(Sub() txtAdministration_SerialNumber.Text = "99130001")
             app.Form.BeginInvoke(Sub() btnAdministration_SerialNumber.PerformClick())
-            Assert.Contains("YYMMAAAA", fnAnswer(DialogResult.OK))
+            Assert.Contains("YYMMAAAA", app.Answer(DialogResult.OK))
             For Each sSN As String In {"24020002", "24010001"}
                 app.Ui(Sub() txtAdministration_SerialNumber.Text = sSN)
                 app.Form.BeginInvoke(Sub() btnAdministration_SerialNumber.PerformClick())
-                fnAnswer(DialogResult.Yes)
+                app.Answer(DialogResult.Yes)
                 Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() lblAdministration_SerialNumber_Value.Text = sSN And txtAdministration_SerialNumber.Text = "")))
             Next
             Assert.Equal({"SS 24020002", "??", "SS 24010001", "??"}, dev.Received().Where(Function(l) l.StartsWith("SS") Or l = "??").Skip(1).ToArray())
@@ -98,11 +84,11 @@ Public Class AdministrationTests
                        numAdministration_Calibration_Amplitude_CoefAdd.Value = 0.25D
                    End Sub)
             app.Form.BeginInvoke(Sub() btnAdministration_Calibration.PerformClick())
-            fnAnswer(DialogResult.Yes)
+            app.Answer(DialogResult.Yes)
             Assert.Equal("CA 1.000000 0 1.500000 25 1.000000 0 1.000000 0", dev.Command("CA"))
             Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() lblHardware_Calibration_Value.Text = "1.000000 0 1.500000 25 1.000000 0 1.000000 0")))
             app.Form.BeginInvoke(Sub() btnAdministration_Calibration_Reset.PerformClick())
-            fnAnswer(DialogResult.Yes)
+            app.Answer(DialogResult.Yes)
             Assert.Equal("CA 1 0 1 0 1 0 1 0", dev.Command("CA 1 "))
             Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() numAdministration_Calibration_Amplitude_CoefMulti.Value = 1 And numAdministration_Calibration_Amplitude_CoefAdd.Value = 0)))
         Finally
@@ -121,7 +107,7 @@ Public Class AdministrationTests
             Assert.Equal(3400 - 2000, app.Ui(Function() arrSignalUserFunction(250)))
             app.Form.BeginInvoke(Sub() btnAdministration_UserFunction_Load.PerformClick())
             prOpenFile(sFile)
-            Assert.Contains("Samples from file: 1000", fnAnswer(DialogResult.No))
+            Assert.Contains("Samples from file: 1000", app.Answer(DialogResult.No))
             Assert.Equal(499L, app.Ui(Function() arrSignalUserFunction_File(999)))
         Finally
             prClose(f, False)
@@ -151,8 +137,8 @@ Public Class AdministrationTests
             f = fnAdministration("FIRMWARE")
             app.Ui(Sub() lstviewAdministration_Firmware.Items.Cast(Of ListViewItem)().First(Function(i) i.SubItems(1).Text = sName And i.SubItems(4).Text = strText_True).Selected = True)
             app.Form.BeginInvoke(Sub() btnAdministration_Firmware.PerformClick())
-            fnAnswer(DialogResult.Yes)
-            Assert.StartsWith("Firmware update for device FG320 finished", fnAnswer(DialogResult.OK))
+            app.Answer(DialogResult.Yes)
+            Assert.StartsWith("Firmware update for device FG320 finished", app.Answer(DialogResult.OK))
             Assert.Equal("(300 bytes of firmware)", dev.Command("(300"))
             Assert.False(app.Ui(Function() f.Visible))
         Finally

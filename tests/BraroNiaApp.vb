@@ -1,4 +1,5 @@
 Imports BraroNia
+Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 
@@ -53,6 +54,21 @@ Public Class BraroNiaApp
            End Sub)
         Assert.True(FG320Device.WaitFor(Function() Ui(Function() iHardwareStatus = 5)))
     End Sub
+
+    ''' <summary>Answers the message box that the program shows and returns its text.</summary>
+    Public Function Answer(r As DialogResult) As String
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim f As System.Windows.Forms.Form = Nothing
+        Assert.True(FG320Device.WaitFor(Function()
+                                            f = Ui(Function() Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(o) o.GetType().Name = "MessageBoxForm" And o.Visible))
+                                            Return f IsNot Nothing
+                                        End Function), "no message box")
+        Return Ui(Function()
+                      Dim s As String = f.GetType().GetField("msgbox_text", flags).GetValue(f)
+                      CType(f.GetType().GetField("buttons", flags).GetValue(f), Button()).First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = r.ToString()).PerformClick()
+                      Return s
+                  End Function)
+    End Function
 
     Public ReadOnly Property AppDir As String
         Get

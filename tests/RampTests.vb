@@ -39,4 +39,25 @@ Public Class RampTests
                End Sub)
         Assert.False(app.Ui(Function() blnRampActive Or blnRampShow))
     End Sub
+
+    <Fact>
+    Public Sub Ramp_UseOnAnEmptyStepShowsTheMessageAndSendsNothing()
+        app.Connect(app.Form.tabHardwareMode_Signal)
+        Try
+            app.Device.Command("SI")                                                      'the mode Open sends
+            app.Ui(Sub()
+                       app.Form.mnuMenu_Ramp.PerformClick()
+                       btnRampConfiguration_RampClear.PerformClick()                      'no step holds values
+                   End Sub)
+            app.Device.Mark()
+            app.Form.BeginInvoke(Sub() btnRampConfiguration_StepUse.PerformClick())
+            Assert.StartsWith("NOT possible to USE Ramp step.", app.Answer(DialogResult.OK))
+            Assert.Empty(app.Device.Received())
+        Finally
+            app.Ui(Sub()
+                       app.Form.mnuMenu_Ramp.PerformClick()
+                       btnCOMPort_Close.PerformClick()
+                   End Sub)
+        End Try
+    End Sub
 End Class

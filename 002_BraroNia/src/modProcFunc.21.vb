@@ -234,7 +234,7 @@ Partial Module modProcFunc
 
             Case "SIGNAL"
                 'SIGNAL
-                If CStr(arrRampConfiguration(iStepPosition).sSignalFrequency) <> "" Then
+                If arrRampConfiguration(iStepPosition).sSignalActive = True Then
                     ' Every field is assigned before prValuesSend, so the send sees the whole step
                     ' and not a mix of old and new values.
                     numModeSignal_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sSignalFrequency)
@@ -254,7 +254,7 @@ Partial Module modProcFunc
 
             Case "SIGNAL_DC"
                 'SIGNAL_DC
-                If CStr(arrRampConfiguration(iStepPosition).sSignalDCDCOffset) <> "" Then
+                If arrRampConfiguration(iStepPosition).sSignalDCActive = True Then
                     ' NumericUpDown.Value raises ArgumentOutOfRangeException outside Minimum to
                     ' Maximum, so the stored value is compared against those limits first. An
                     ' out-of-range step only shows the message and leaves the control as it was.
@@ -272,7 +272,7 @@ Partial Module modProcFunc
 
             Case "SPEED"
                 'SPEED
-                If CStr(arrRampConfiguration(iStepPosition).sSpeedFrequency) <> "" Then
+                If arrRampConfiguration(iStepPosition).sSpeedActive = True Then
                     ' All three values are range-checked before any of them is assigned, so the
                     ' step is applied either fully or not at all.
                     If CDec(arrRampConfiguration(iStepPosition).sSpeedFrequency) >= numModeSpeed_Frequency.Minimum And CDec(arrRampConfiguration(iStepPosition).sSpeedFrequency) <= numModeSpeed_Frequency.Maximum _
@@ -293,7 +293,7 @@ Partial Module modProcFunc
 
             Case "CURRENT_DC"
                 'CURRENT_DC
-                If CStr(arrRampConfiguration(iStepPosition).sCurrentDCCurrent) <> "" Then
+                If arrRampConfiguration(iStepPosition).sCurrentDCActive = True Then
                     ' Same rule as SIGNAL_DC: check against the control limits first, then assign,
                     ' then send.
                     If CDec(arrRampConfiguration(iStepPosition).sCurrentDCCurrent) >= numModeCurrentDC_Current.Minimum And CDec(arrRampConfiguration(iStepPosition).sCurrentDCCurrent) <= numModeCurrentDC_Current.Maximum Then
@@ -310,7 +310,7 @@ Partial Module modProcFunc
 
             Case "CURRENT"
                 'CURRENT
-                If CStr(arrRampConfiguration(iStepPosition).sCurrentFrequency) <> "" Then
+                If arrRampConfiguration(iStepPosition).sCurrentActive = True Then
                     ' As in SIGNAL, every field is set before prValuesSend so the device gets the
                     ' complete step in one send.
                     numModeCurrent_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentFrequency)
