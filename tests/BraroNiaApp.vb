@@ -11,6 +11,8 @@ Public Class BraroNiaApp
     Public ReadOnly Form As BraroNia.frmMain
     ''' <summary>The generator's stand-in: up before the program, whose registry scan reads it once.</summary>
     Public ReadOnly Device As New FG320Device
+    ''' <summary>The sensor list's Active column as the start shows it, before a test rebuilds the list.</summary>
+    Public ReadOnly SensorActiveAtStart As String()
 
     Public Sub New()
         Dim t As New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
@@ -26,6 +28,7 @@ Public Class BraroNiaApp
         Do Until Ui(Function() Form.Visible)
             Thread.Sleep(200)
         Loop
+        SensorActiveAtStart = Ui(Function() lstviewSensor.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
     End Sub
 
     ''' <summary>Runs f on the UI thread; a step that blocks (a message box) fails the test.</summary>

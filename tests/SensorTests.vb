@@ -11,6 +11,7 @@ Public Class SensorTests
     <Fact>
     Public Sub Sensors_DefaultDeleteEditSaveAndLoadFollowInTheLists()
         Dim sFile As String = Path.Combine(app.AppDir, "Configuration", "test_sensor.fgs")
+        Assert.Equal(Enumerable.Repeat("Yes", 16), app.SensorActiveAtStart)                'the list the start shows
         app.Ui(Sub()
                    app.Form.tabHardwareMode.SelectedTab = app.Form.tabSensor
                    btnSensor_Default.PerformClick()

@@ -182,8 +182,9 @@ Partial Module modProcFunc
             Call prSetting_DefaultLoad_SW() 'na formAbout naplni hodnoty
 
             ' The language texts (strText_True/False among them) are set before the form
-            ' controls take them.
+            ' controls take them; the sensor list, shown above without them, is shown again.
             Call prLanguage(strLanguage) 'nastaveni okna Settings po startu
+            Call prSensor_ListView_Show()
 
             Call prFormControl_MySetting() 'nastaveni okna Settings po startu
 
