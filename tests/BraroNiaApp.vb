@@ -1,4 +1,5 @@
 Imports BraroNia
+Imports System.Reflection
 Imports System.Threading
 Imports System.Windows.Forms
 
@@ -10,6 +11,8 @@ Public Class BraroNiaApp
     Public ReadOnly Form As BraroNia.frmMain
     ''' <summary>The generator's stand-in: up before the program, whose registry scan reads it once.</summary>
     Public ReadOnly Device As New FG320Device
+    ''' <summary>The sensor list's Active column as the start shows it, before a test rebuilds the list.</summary>
+    Public ReadOnly SensorActiveAtStart As String()
 
     Public Sub New()
         Dim t As New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
@@ -25,6 +28,7 @@ Public Class BraroNiaApp
         Do Until Ui(Function() Form.Visible)
             Thread.Sleep(200)
         Loop
+        SensorActiveAtStart = Ui(Function() lstviewSensor.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray())
     End Sub
 
     ''' <summary>Runs f on the UI thread; a step that blocks (a message box) fails the test.</summary>
@@ -53,6 +57,21 @@ Public Class BraroNiaApp
            End Sub)
         Assert.True(FG320Device.WaitFor(Function() Ui(Function() iHardwareStatus = 5)))
     End Sub
+
+    ''' <summary>Answers the message box that the program shows and returns its text.</summary>
+    Public Function Answer(r As DialogResult) As String
+        Const flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim f As System.Windows.Forms.Form = Nothing
+        Assert.True(FG320Device.WaitFor(Function()
+                                            f = Ui(Function() Application.OpenForms.Cast(Of System.Windows.Forms.Form)().FirstOrDefault(Function(o) o.GetType().Name = "MessageBoxForm" And o.Visible))
+                                            Return f IsNot Nothing
+                                        End Function), "no message box")
+        Return Ui(Function()
+                      Dim s As String = f.GetType().GetField("msgbox_text", flags).GetValue(f)
+                      CType(f.GetType().GetField("buttons", flags).GetValue(f), Button()).First(Function(b) b IsNot Nothing AndAlso b.Text.Replace("&", "") = r.ToString()).PerformClick()
+                      Return s
+                  End Function)
+    End Function
 
     Public ReadOnly Property AppDir As String
         Get
