@@ -18,20 +18,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     End Enum
 
     Public Enum ChartDashStyle
-        NotSet
         Dash
-        DashDot
-        DashDotDot
-        Dot
         Solid
     End Enum
 
     Public Enum TextOrientation
-        Auto
         Horizontal
-        Rotated90
         Rotated270
-        Stacked
     End Enum
 
     ''' <summary>An element found by its name in a chart's collection.</summary>
@@ -82,25 +75,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Text As String = ""
         Public Property DockedToChartArea As String
         Public Property Font As Font
-        Public Property ForeColor As Color = Color.Black
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(sText As String)
-            Text = sText
-        End Sub
     End Class
 
     Public Class Legend
         Inherits ChartNamedElement
-
-        Public Sub New()
-        End Sub
-
-        Public Sub New(sName As String)
-            Name = sName
-        End Sub
     End Class
 
     Public Class Grid
@@ -110,7 +88,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Class TickMark
         Public Property Interval As Double
-        Public Property Enabled As Boolean = True
     End Class
 
     Public Class LabelStyle
@@ -179,11 +156,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class Series
         Inherits ChartNamedElement
         Public ReadOnly Property Points As DataPointCollection
-
-        Public Sub New()
-            Points = New DataPointCollection(Me)
-        End Sub
-        Public Property ChartArea As String = ""
         Public Property LegendText As String = ""
         Public Property YAxisType As AxisType
         Public Property ChartType As SeriesChartType
@@ -191,6 +163,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property BorderDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property MarkerSize As Integer = 5
         Public Property BorderWidth As Integer = 1
+
+        Public Sub New()
+            Points = New DataPointCollection(Me)
+        End Sub
     End Class
 
     Public Class Chart
@@ -213,7 +189,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim rPlot As New RectangleF(10, 10, Math.Max(1, Width - 20), Math.Max(1, Height - 20))
             If Titles.Count > 0 AndAlso Titles(0).Text <> "" Then
                 Dim oFont As Font = If(Titles(0).Font, Font)
-                Using oBrush As New SolidBrush(Titles(0).ForeColor)
+                Using oBrush As New SolidBrush(ForeColor)
                     e.Graphics.DrawString(Titles(0).Text, oFont, oBrush, rPlot.X, 2)
                 End Using
                 rPlot.Y += oFont.Height
@@ -222,9 +198,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             For Each oSeries As Series In Series
                 If oSeries.Points.Count < 2 Or ChartAreas.Count = 0 Then Continue For
                 Dim oArea As ChartArea = ChartAreas(0)
-                For Each oNamed As ChartArea In ChartAreas
-                    If oNamed.Name = oSeries.ChartArea Then oArea = oNamed
-                Next
                 Dim oAxisY As Axis = If(oSeries.YAxisType = AxisType.Secondary, oArea.AxisY2, oArea.AxisY)
                 Dim dX As Double() = oSeries.Points.Select(Function(p) p.XValue).ToArray()
                 Dim dY As Double() = oSeries.Points.Select(Function(p) p.YValues(0)).ToArray()
