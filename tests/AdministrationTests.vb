@@ -17,9 +17,16 @@ Public Class AdministrationTests
         dev = a.Device
     End Sub
 
+    ' True while the menu's ShowDialog has not returned.
+    Private blnShown As Boolean
+
     ' Opens the (modal) administration window from the menu on the page with the tag.
     Private Function fnAdministration(sTag As String) As frmAdministration
-        app.Form.BeginInvoke(Sub() app.Form.mnuMenu_Setting_Administration.PerformClick())
+        blnShown = True
+        app.Form.BeginInvoke(Sub()
+                                 app.Form.mnuMenu_Setting_Administration.PerformClick()
+                                 blnShown = False
+                             End Sub)
         Dim f As frmAdministration = Nothing
         Assert.True(FG320Device.WaitFor(Function()
                                             f = app.Ui(Function() Application.OpenForms.OfType(Of frmAdministration)().FirstOrDefault(Function(o) o.Visible))
@@ -47,6 +54,8 @@ Public Class AdministrationTests
                    f.Close()
                    If blnDisconnect Then btnCOMPort_Close.PerformClick()
                End Sub)
+        ' the next open must not reach the window before its ShowDialog has ended
+        Assert.True(FG320Device.WaitFor(Function() Not blnShown))
     End Sub
 
     <Fact>
@@ -108,7 +117,8 @@ Public Class AdministrationTests
             app.Form.BeginInvoke(Sub() btnAdministration_UserFunction_Load.PerformClick())
             prOpenFile(sFile)
             Assert.Contains("Samples from file: 1000", app.Answer(DialogResult.No))
-            Assert.Equal(499L, app.Ui(Function() arrSignalUserFunction_File(999)))
+            ' the samples are read after the message box
+            Assert.True(FG320Device.WaitFor(Function() app.Ui(Function() arrSignalUserFunction_File(999) = 499)))
         Finally
             prClose(f, False)
         End Try
