@@ -42,7 +42,7 @@ Public Class FG320Device
         WaitFor(Function()
                     s = Received().LastOrDefault(Function(l) l.StartsWith(sPrefix))
                     Return s IsNot Nothing
-                End Function, 5000)
+                End Function)
         Assert.True(s IsNot Nothing, "the device received no " & sPrefix & ": " & String.Join(" | ", Received()))
         Return s
     End Function
