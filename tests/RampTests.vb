@@ -60,4 +60,46 @@ Public Class RampTests
                    End Sub)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Ramp_InsertAndDeleteMoveEachStepsActiveFlagWithItsValues()
+        app.Connect(app.Form.tabHardwareMode_Signal)
+        Try
+            app.Device.Command("SI")                                                      'the mode Open sends
+            app.Ui(Sub()
+                       app.Form.mnuMenu_Ramp.PerformClick()
+                       rbtnRampConfiguration_Mode_Advanced.PerformClick()
+                       btnRampConfiguration_RampClear.PerformClick()
+                       For i As Integer = 3 To 1 Step -1                                  'steps 3, 2, 1: 13, 12, 11 Hz, each by <<
+                           trackbarRampConfiguration_Position.Value = i
+                           numModeSignal_Frequency.Value = 10 + i
+                           btnModeSignal_RampStep(i, 1).PerformClick()
+                       Next
+                       trackbarRampConfiguration_Position.Value = 2
+                       btnRampConfiguration_StepInsert.PerformClick()
+                       trackbarRampConfiguration_Position.Value = 4
+                   End Sub)
+            app.Device.Mark()
+            app.Form.BeginInvoke(Sub() btnRampConfiguration_StepUse.PerformClick())
+            Assert.StartsWith("SI 1300 ", app.Device.Command("SI"))                       'step 3 moved to 4 with its flag
+            app.Ui(Sub() trackbarRampConfiguration_Position.Value = 2)
+            app.Device.Mark()
+            app.Form.BeginInvoke(Sub() btnRampConfiguration_StepUse.PerformClick())
+            Assert.StartsWith("NOT possible to USE Ramp step.", app.Answer(DialogResult.OK))
+            Assert.Empty(app.Device.Received())
+            app.Ui(Sub()
+                       btnRampConfiguration_StepDelete.PerformClick()
+                       trackbarRampConfiguration_Position.Value = 3
+                   End Sub)
+            app.Device.Mark()
+            app.Form.BeginInvoke(Sub() btnRampConfiguration_StepUse.PerformClick())
+            Assert.StartsWith("SI 1300 ", app.Device.Command("SI"))
+        Finally
+            app.Ui(Sub()
+                       rbtnRampConfiguration_Mode_Basic.PerformClick()
+                       app.Form.mnuMenu_Ramp.PerformClick()
+                       btnCOMPort_Close.PerformClick()
+                   End Sub)
+        End Try
+    End Sub
 End Class

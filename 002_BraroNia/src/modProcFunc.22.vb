@@ -13,6 +13,7 @@ Partial Module modProcFunc
                 ' clears slot 2, and the total becomes 6. The array needs a slot at index
                 ' sStepTotal + 1.
                 For I As Integer = iRampConfiguration.sStepTotal To iRampConfiguration.sStepPosition Step -1
+                    arrRampConfiguration(I + 1).sSignalActive = arrRampConfiguration(I).sSignalActive
                     arrRampConfiguration(I + 1).sSignalFrequency = arrRampConfiguration(I).sSignalFrequency
                     arrRampConfiguration(I + 1).sSignalAmplitude = arrRampConfiguration(I).sSignalAmplitude
                     arrRampConfiguration(I + 1).sSignalShape = arrRampConfiguration(I).sSignalShape
@@ -26,6 +27,7 @@ Partial Module modProcFunc
 
                 ' Slot sStepPosition still holds the step that was just copied up, so it is reset
                 ' here to become the new empty step.
+                arrRampConfiguration(iRampConfiguration.sStepPosition).sSignalActive = False
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSignalFrequency = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSignalAmplitude = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSignalShape = ""
@@ -43,8 +45,10 @@ Partial Module modProcFunc
 
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
             Case "SIGNAL_DC"
-                ' Only the DC offset moves in this mode, and the vacated slot keeps its old value.
+                ' Only the DC offset and its Active flag move in this mode, and the vacated slot keeps
+                ' its old value.
                 For I As Integer = iRampConfiguration.sStepTotal To iRampConfiguration.sStepPosition Step -1
+                    arrRampConfiguration(I + 1).sSignalDCActive = arrRampConfiguration(I).sSignalDCActive
                     arrRampConfiguration(I + 1).sSignalDCDCOffset = arrRampConfiguration(I).sSignalDCDCOffset
                 Next I
 
@@ -54,11 +58,13 @@ Partial Module modProcFunc
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
             Case "SPEED"
                 For I As Integer = iRampConfiguration.sStepTotal To iRampConfiguration.sStepPosition Step -1
+                    arrRampConfiguration(I + 1).sSpeedActive = arrRampConfiguration(I).sSpeedActive
                     arrRampConfiguration(I + 1).sSpeedFrequency = arrRampConfiguration(I).sSpeedFrequency
                     arrRampConfiguration(I + 1).sSpeedSpeed = arrRampConfiguration(I).sSpeedSpeed
                     arrRampConfiguration(I + 1).sSpeedTeeth = arrRampConfiguration(I).sSpeedTeeth
                 Next I
 
+                arrRampConfiguration(iRampConfiguration.sStepPosition).sSpeedActive = False
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSpeedFrequency = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSpeedSpeed = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sSpeedTeeth = 0
@@ -68,9 +74,10 @@ Partial Module modProcFunc
 
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
             Case "CURRENT_DC"
-                ' Only the DC current moves in this mode, and the vacated slot keeps its old
-                ' value.
+                ' Only the DC current and its Active flag move in this mode, and the vacated slot
+                ' keeps its old value.
                 For I As Integer = iRampConfiguration.sStepTotal To iRampConfiguration.sStepPosition Step -1
+                    arrRampConfiguration(I + 1).sCurrentDCActive = arrRampConfiguration(I).sCurrentDCActive
                     arrRampConfiguration(I + 1).sCurrentDCCurrent = arrRampConfiguration(I).sCurrentDCCurrent
                 Next I
 
@@ -80,6 +87,7 @@ Partial Module modProcFunc
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
             Case "CURRENT"
                 For I As Integer = iRampConfiguration.sStepTotal To iRampConfiguration.sStepPosition Step -1
+                    arrRampConfiguration(I + 1).sCurrentActive = arrRampConfiguration(I).sCurrentActive
                     arrRampConfiguration(I + 1).sCurrentFrequency = arrRampConfiguration(I).sCurrentFrequency
                     arrRampConfiguration(I + 1).sCurrentAmplitude = arrRampConfiguration(I).sCurrentAmplitude
                     arrRampConfiguration(I + 1).sCurrentShape = arrRampConfiguration(I).sCurrentShape
@@ -91,6 +99,7 @@ Partial Module modProcFunc
                     arrRampConfiguration(I + 1).sCurrentKeyLevelLow = arrRampConfiguration(I).sCurrentKeyLevelLow
                 Next I
 
+                arrRampConfiguration(iRampConfiguration.sStepPosition).sCurrentActive = False
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sCurrentFrequency = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sCurrentAmplitude = 0
                 arrRampConfiguration(iRampConfiguration.sStepPosition).sCurrentShape = ""
@@ -120,6 +129,7 @@ Partial Module modProcFunc
                 ' becomes 4. The last pass reads slot sStepTotal + 1, so the array needs that
                 ' index. If the position is past the total, the body does not run.
                 For I As UShort = iRampConfiguration.sStepPosition To iRampConfiguration.sStepTotal
+                    arrRampConfiguration(I).sSignalActive = arrRampConfiguration(I + 1).sSignalActive
                     arrRampConfiguration(I).sSignalFrequency = arrRampConfiguration(I + 1).sSignalFrequency
                     arrRampConfiguration(I).sSignalAmplitude = arrRampConfiguration(I + 1).sSignalAmplitude
                     arrRampConfiguration(I).sSignalShape = arrRampConfiguration(I + 1).sSignalShape
@@ -155,8 +165,10 @@ Partial Module modProcFunc
                 numRampConfiguration_StepTotal.Value = iRampConfiguration.sStepTotal
             Case "SIGNAL_DC"
                 For I As UShort = iRampConfiguration.sStepPosition To iRampConfiguration.sStepTotal
+                    arrRampConfiguration(I).sSignalDCActive = arrRampConfiguration(I + 1).sSignalDCActive
                     arrRampConfiguration(I).sSignalDCDCOffset = arrRampConfiguration(I + 1).sSignalDCDCOffset
                 Next I
+                arrRampConfiguration(iRampConfiguration.sStepTotal).sSignalDCActive = False
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSignalDCDCOffset = 0
 
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
@@ -165,11 +177,13 @@ Partial Module modProcFunc
                 numRampConfiguration_StepTotal.Value = iRampConfiguration.sStepTotal
             Case "SPEED"
                 For I As UShort = iRampConfiguration.sStepPosition To iRampConfiguration.sStepTotal
+                    arrRampConfiguration(I).sSpeedActive = arrRampConfiguration(I + 1).sSpeedActive
                     arrRampConfiguration(I).sSpeedFrequency = arrRampConfiguration(I + 1).sSpeedFrequency
                     arrRampConfiguration(I).sSpeedSpeed = arrRampConfiguration(I + 1).sSpeedSpeed
                     arrRampConfiguration(I).sSpeedTeeth = arrRampConfiguration(I + 1).sSpeedTeeth
                 Next I
 
+                arrRampConfiguration(iRampConfiguration.sStepTotal).sSpeedActive = False
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSpeedFrequency = 0
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSpeedSpeed = 0
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSpeedTeeth = 0
@@ -180,8 +194,10 @@ Partial Module modProcFunc
                 numRampConfiguration_StepTotal.Value = iRampConfiguration.sStepTotal
             Case "CURRENT_DC"
                 For I As UShort = iRampConfiguration.sStepPosition To iRampConfiguration.sStepTotal
+                    arrRampConfiguration(I).sCurrentDCActive = arrRampConfiguration(I + 1).sCurrentDCActive
                     arrRampConfiguration(I).sCurrentDCCurrent = arrRampConfiguration(I + 1).sCurrentDCCurrent
                 Next I
+                arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentDCActive = False
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentDCCurrent = 0
 
                 prRampConfiguration_ShowData(iRampConfiguration_Step_MaxVisible)
@@ -190,6 +206,7 @@ Partial Module modProcFunc
                 numRampConfiguration_StepTotal.Value = iRampConfiguration.sStepTotal
             Case "CURRENT"
                 For I As UShort = iRampConfiguration.sStepPosition To iRampConfiguration.sStepTotal
+                    arrRampConfiguration(I).sCurrentActive = arrRampConfiguration(I + 1).sCurrentActive
                     arrRampConfiguration(I).sCurrentFrequency = arrRampConfiguration(I + 1).sCurrentFrequency
                     arrRampConfiguration(I).sCurrentAmplitude = arrRampConfiguration(I + 1).sCurrentAmplitude
                     arrRampConfiguration(I).sCurrentShape = arrRampConfiguration(I + 1).sCurrentShape
@@ -201,6 +218,7 @@ Partial Module modProcFunc
                     arrRampConfiguration(I).sCurrentKeyLevelLow = arrRampConfiguration(I + 1).sCurrentKeyLevelLow
                 Next I
 
+                arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentActive = False
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentFrequency = 0
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentAmplitude = 0
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sCurrentShape = ""
