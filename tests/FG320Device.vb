@@ -17,7 +17,13 @@ Public Class FG320Device
         Dim sExe As String = Path.Combine(Path.GetDirectoryName(GetType(FG320Device).Assembly.Location), "FG320.exe")
         p = Process.Start(New ProcessStartInfo("mono", """" & sExe & """ " & Port & " " & sLog) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         p.BeginOutputReadLine()
-        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() p.Kill()
+        ' Killed, the stand-in's own Finally doesn't run: unplugged here, its port leaves the device map.
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub()
+                                                            p.Kill()
+                                                            Using rkMap As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.CreateSubKey("Hardware\DeviceMap\SerialComm")
+                                                                rkMap.DeleteValue("\Device\" & Path.GetFileName(Port), False)
+                                                            End Using
+                                                        End Sub
         Assert.True(WaitFor(Function() File.Exists(sLog) AndAlso File.ReadAllText(sLog).Contains("stand-in on")))
     End Sub
 
