@@ -74,19 +74,21 @@ Public Class frmMain
                             ' The process must match on both name and main module file.
                             ' CloseMainWindow only asks the window to close, and Close releases
                             ' this Process object.
-                            If (oProcess.ProcessName = strApplicationAssemlyName And oProcess.MainModule.ModuleName = strApplication = True) Then oProcess.CloseMainWindow() : oProcess.Close()
+                            If (oProcess.ProcessName = strApplicationAssemlyName And oProcess.MainModule.ModuleName = strApplication = True) Then oProcess.CloseMainWindow() : oProcess.WaitForExit() : oProcess.Close()
                         Catch ex As Exception
                             MessageBox.Show("Error during update (processes)." & vbCrLf & vbCrLf & _
                                             "Chyba v prubehu aktualizace (procesy).", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-                            Process.Start(strApplicationDirectory & "\APP")
+                            Process.Start(strApplicationDirectory & "\" & strApplication)
                             Me.Close()
+                            Exit Sub
                         End Try
                     Next
 
                     '2] replace files (and rename app)
+                    Dim strFileMask As String = strApplication
+                    Dim blnRenamed As Boolean = False
                     Try
                         'replace mask
-                        Dim strFileMask As String = strApplication
                         ' InStr is 1-based and ignores case, so "Prog.EXE" gives 5 and
                         ' Substring(0, 4) yields "Prog.bck"; a name without ".exe" gives 0,
                         ' Substring throws and the catch below reports it.
@@ -102,6 +104,7 @@ Public Class frmMain
 
                         'replace EXE -> BCK
                         My.Computer.FileSystem.RenameFile(strApplicationDirectory & "\" & strApplication, strFileMask)
+                        blnRenamed = True
 
                         'replace update file
                         My.Computer.FileSystem.CopyFile(strApplicationDirectory & "\update\" & strApplicationUpdate, strApplicationDirectory & "\" & strApplication, True)
@@ -110,6 +113,12 @@ Public Class frmMain
                         MessageBox.Show("Error during update (copy file)." & vbCrLf & vbCrLf & _
                                         "Chyba v prubehu aktualizace (kopirovani souboru).", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                         MsgBox(ex.ToString)
+                        If blnRenamed Then
+                            If My.Computer.FileSystem.FileExists(strApplicationDirectory & "\" & strApplication) Then
+                                My.Computer.FileSystem.DeleteFile(strApplicationDirectory & "\" & strApplication)
+                            End If
+                            My.Computer.FileSystem.RenameFile(strApplicationDirectory & "\" & strFileMask, strApplication)
+                        End If
                     End Try
 
                 Else
