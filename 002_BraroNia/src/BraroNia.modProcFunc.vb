@@ -148,7 +148,7 @@ Partial Module modProcFunc
         chrtCurrentDC.ChartAreas("CurrentDC").AxisY2.MinorGrid.Enabled = False
 
         ' Inseting values
-        For idx = 0 To iCurrentDCMax Step 1
+        For idx = iCurrentDCMin To iCurrentDCMax Step 1
             ' This maps the input linearly onto the output range: out = (outMax − outMin) × (idx −
             ' inMin) / (inMax − inMin) + outMin. For example, inputs 4 to 20 and outputs 0 to 100
             ' give 50 at idx 12. VB "/" returns Double, so the fraction is not cut to zero.
