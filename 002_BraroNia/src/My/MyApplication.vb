@@ -13,7 +13,7 @@ Partial Friend Class MyApplication
         appMutex = New System.Threading.Mutex(False, "PROFESS_BraroNia_FG320_1", appMutex_CreatedNew)
         ' Tried only when the first name is taken; two named slots allow at most two running
         ' copies.
-        If (appMutex_CreatedNew = False) Then appMutex = New System.Threading.Mutex(False, "PROFESS_BraroNia_FG320_2", appMutex_CreatedNew)
+        If (appMutex_CreatedNew = False) Then appMutex.Close() : appMutex = New System.Threading.Mutex(False, "PROFESS_BraroNia_FG320_2", appMutex_CreatedNew)
 
         ' Show the message.
         If (appMutex_CreatedNew = False) Then
