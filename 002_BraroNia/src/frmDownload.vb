@@ -37,9 +37,9 @@ Public Class frmDownload
             lblDownloadUpdateProgress_Value.Text = ""
 
             'Update Detection - Update all the new version, any Administrator Mode and Special H/W Function detection
-            If (strUpdateVersion > Application.ProductVersion) Or _
-               (blnAdministratorMode = True And strUpdateVersion >= Application.ProductVersion) Or _
-               (blnHardware_SpecialFunction = True And strUpdateVersion >= Application.ProductVersion) Then
+            If (fnCompareVersion(strUpdateVersion, Application.ProductVersion) > 0) Or _
+               (blnAdministratorMode = True And fnCompareVersion(strUpdateVersion, Application.ProductVersion) >= 0) Or _
+               (blnHardware_SpecialFunction = True And fnCompareVersion(strUpdateVersion, Application.ProductVersion) >= 0) Then
                 'Options on
                 gboxDownloadOption.Enabled = True
                 btnDownloadOK.Enabled = True
@@ -112,6 +112,15 @@ Public Class frmDownload
         ' bar to 45%.
         pbarUpdateProgress.Value = e.ProgressPercentage
     End Sub
+
+    Private Function fnCompareVersion(ByVal strA As String, ByVal strB As String) As Integer
+        Dim verA As Version = Nothing
+        Dim verB As Version = Nothing
+        If Version.TryParse(strA, verA) AndAlso Version.TryParse(strB, verB) Then
+            Return verA.CompareTo(verB)
+        End If
+        Return String.Compare(strA, strB, StringComparison.Ordinal)
+    End Function
 
 #End Region
 
