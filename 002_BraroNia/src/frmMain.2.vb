@@ -106,6 +106,8 @@ Partial Public Class frmMain
         Dim strQuitMessage As String = ""
         If (strLanguage = "EN") Then strQuitMessage = "COM Port (" & COMPort.PortName & ") is open." & vbNewLine & "Do you want to quit this application?"
         If (strLanguage = "CZ") Then strQuitMessage = "COM Port (" & COMPort.PortName & ") je otevřen." & vbNewLine & "Chcete ukončit aplikaci?"
+        If (strLanguage = "DE") Then strQuitMessage = "COM Port (" & COMPort.PortName & ") ist geöffnet." & vbNewLine & "Möchten Sie die Anwendung beenden?"
+        If (strLanguage = "ES") Then strQuitMessage = "El puerto COM (" & COMPort.PortName & ") está abierto." & vbNewLine & "¿Desea salir de la aplicación?"
 
         ' The prompt appears only when the port is open. Answering No sets e.Cancel, so the form
         ' stays open.
