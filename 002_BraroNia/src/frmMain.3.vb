@@ -36,12 +36,12 @@ Partial Public Class frmMain
                     If blnRampCycle_Forward Then
                         If iRampConfiguration.sStepPosition <> iRampConfiguration.sStepTotal Then
                             iRampConfiguration.sStepPosition += 1
-                        Else
+                        ElseIf iRampConfiguration.sStepTotal > 1 Then
                             blnRampCycle_Forward = False
                             ' At the last step the direction flips and the position moves straight
                             ' back one, so the end value is shown once per pass. With sStepTotal 4
-                            ' the sequence is 1,2,3,4,3,2,1,2,... This keeps the position inside
-                            ' 1..sStepTotal only while sStepTotal is at least 2.
+                            ' the sequence is 1,2,3,4,3,2,1,2,... With sStepTotal 1 the position
+                            ' stays at 1.
                             iRampConfiguration.sStepPosition -= 1
                         End If
                     Else
@@ -238,7 +238,7 @@ Partial Public Class frmMain
                     If blnRampCycle_Forward Then
                         If iRampConfiguration.sStepPosition <> iRampConfiguration.sStepTotal Then
                             iRampConfiguration.sStepPosition += 1
-                        Else
+                        ElseIf iRampConfiguration.sStepTotal > 1 Then
                             blnRampCycle_Forward = False
                             iRampConfiguration.sStepPosition -= 1
                         End If
