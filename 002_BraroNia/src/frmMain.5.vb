@@ -25,7 +25,7 @@ Partial Public Class frmMain
                     ' and an output range of -10..10, the result is 20 * (8 / 16) + -10 = 0.
                     genTEMP = (iSignalDCMax - iSignalDCMin) * ((genCalculatorSignalDCValue_Output - genCalculatorSignalDCMin_Output) / (genCalculatorSignalDCMax_Output - genCalculatorSignalDCMin_Output)) + iSignalDCMin
                 Else
-                    genTEMP = (iSignalDCMax - iSignalDCMin) * ((genCalculatorSignalDCValue_Output - genCalculatorSignalDCMin_Output) / (genCalculatorSignalDCMax_Output - genCalculatorSignalDCMin_Output)) + iSignalDCMin
+                    genTEMP = (iSignalDCMax - iSignalDCMin) * ((genCalculatorSignalDCMax_Output - genCalculatorSignalDCValue_Output) / (genCalculatorSignalDCMax_Output - genCalculatorSignalDCMin_Output)) + iSignalDCMin
                 End If
 
                 'Is value in range?
