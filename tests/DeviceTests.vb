@@ -99,6 +99,7 @@ Public Class DeviceTests
                 Assert.Equal(dOffset + dAmplitude / 1000, dY.Max(), 6)
                 Assert.Equal(dOffset - dAmplitude / 1000, dY.Min(), 6)
             Next
+            Assert.True(app.Ui(Function() app.Form.mnuMenu_Setting_DefaultSettingHW.Enabled))  'back on the signal tab
         Finally
             app.Ui(Sub() numModeSignal_Amplitude.Value = 400)
             prDisconnect()

@@ -443,12 +443,16 @@ Partial Public Class frmMain
                     mnuMenu_Setting_DefaultSettingHW.Enabled = False
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeSignalOverview_text
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     prShowSignalInfo()
 
                     prShowSignal()
+
+                    modVariable.txtHardwareMode = "SIGNAL_OVERVIEW"
 
                     If modVariable.strLanguage = "EN" Then prLogging(fnDT() + " - generator mode ... " + tabHardwareMode.SelectedTab.Text)
                     If modVariable.strLanguage = "CZ" Then prLogging(fnDT() + " - generator mod ... " + tabHardwareMode.SelectedTab.Text)
@@ -463,8 +467,10 @@ Partial Public Class frmMain
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeSensor_text
 
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     If modVariable.strLanguage = "EN" Then prLogging(fnDT() + " - generator mode ... " + tabHardwareMode.SelectedTab.Text)
                     If modVariable.strLanguage = "CZ" Then prLogging(fnDT() + " - generator mod ... " + tabHardwareMode.SelectedTab.Text)
@@ -482,8 +488,10 @@ Partial Public Class frmMain
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeRampSetup_text
 
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     If COMPort.IsOpen = True Then
                         pboxHardwareMode.Image = My.Resources.mode_signal_v3
@@ -503,8 +511,10 @@ Partial Public Class frmMain
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeRampOverview_text
 
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     prShowRamp()
 
@@ -521,8 +531,10 @@ Partial Public Class frmMain
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeVibrationCalculator_text
 
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     If modVariable.strLanguage = "EN" Then prLogging(fnDT() + " - generator mode ... " + tabHardwareMode.SelectedTab.Text)
                     If modVariable.strLanguage = "CZ" Then prLogging(fnDT() + " - generator mod ... " + tabHardwareMode.SelectedTab.Text)
@@ -534,8 +546,10 @@ Partial Public Class frmMain
                     mnuMenu_Setting_DefaultSettingHW.Enabled = False
                     niNotifyIcon.Text = My.Settings.cnstApplicationName & vbCrLf & My.Resources.resLanguageResource.ModeHardware_text
                     mnuMenuContext_ModeSignal.Checked = False
+                    mnuMenuContext_ModeSignalDC.Checked = False
                     mnuMenuContext_ModeSpeed.Checked = False
                     mnuMenuContext_ModeCurrentDC.Checked = False
+                    mnuMenuContext_ModeCurrent.Checked = False
 
                     ' The hardware info tab redraws the ramp view, the same as the ramp
                     ' overview tab.
