@@ -96,6 +96,7 @@ Partial Module modForm
                     oObject(i, j).TabIndex = 0
                     oObject(i, j).TabStop = False
                     oObject(i, j).Text = sText
+                    oObject(i, j).TextAlign = sTextAlign
                     oObject(i, j).Checked = False
                     oObject(i, j).Tag = "chkbox"
                     oObject(i, j).Visible = True
