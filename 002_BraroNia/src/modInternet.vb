@@ -190,9 +190,9 @@ Module modInternet
 
                 'listview - item - info
                 iIndex = InStr(fiFileInfo.Name, "-", CompareMethod.Text)
-                strVersion_File = fiFileInfo.Name.Substring(iIndex, 8)
+                If iIndex > 0 AndAlso fiFileInfo.Name.Length >= iIndex + 8 Then strVersion_File = fiFileInfo.Name.Substring(iIndex, 8)
                 iIndex = InStr(iIndex + 1, fiFileInfo.Name, "-", CompareMethod.Text)
-                strVersion_Version = fiFileInfo.Name.Substring(iIndex, 3)
+                If iIndex > 0 AndAlso fiFileInfo.Name.Length >= iIndex + 3 Then strVersion_Version = fiFileInfo.Name.Substring(iIndex, 3)
 
                 lvItem.SubItems.Add(strVersion_Version)
                 lvItem.SubItems.Add(strVersion_File)
@@ -273,9 +273,9 @@ Module modInternet
 
                         'listview - item - info
                         iIndex = InStr(fiFileinfo.Name, "-", CompareMethod.Text)
-                        strVersion_File = fiFileinfo.Name.Substring(iIndex, 8)
+                        If iIndex > 0 AndAlso fiFileinfo.Name.Length >= iIndex + 8 Then strVersion_File = fiFileinfo.Name.Substring(iIndex, 8)
                         iIndex = InStr(iIndex + 1, fiFileinfo.Name, "-", CompareMethod.Text)
-                        strVersion_Version = fiFileinfo.Name.Substring(iIndex, 3)
+                        If iIndex > 0 AndAlso fiFileinfo.Name.Length >= iIndex + 3 Then strVersion_Version = fiFileinfo.Name.Substring(iIndex, 3)
 
                         lvItem1.SubItems.Add(strVersion_Version)
                         lvItem1.SubItems.Add(strVersion_File)
@@ -503,8 +503,8 @@ Module modInternet
                     'exe - exist
                     If Not blnUrlEXE_ZIP And Not blnUrlEXE_EXE Then
                         frmDownload.rbtnDownloadEXE.Enabled = False
-                        frmDownload.rbtnDownloadSetup.Checked = False
-                        frmDownload.rbtnDownloadEXE.Checked = True
+                        frmDownload.rbtnDownloadEXE.Checked = False
+                        frmDownload.rbtnDownloadSetup.Checked = True
                     End If
                 End If
             Else
@@ -689,6 +689,14 @@ Module modInternet
         'changelog - insert-update-beginning / yyyy-MM-dd-HH:mm
         '          - update-update-beginning   / 2021-08-31-07:24
 
+        'condition - download - error / cancelled
+        If e.Cancelled OrElse e.Error IsNot Nothing Then
+            'logging - write
+            If strLanguage = "EN" Then prLogging(fnDT() & " - download error")
+            If strLanguage = "CZ" Then prLogging(fnDT() & " - stahovani chyba")
+            Exit Sub
+        End If
+
         'label - value
         frmDownload.lblDownloadUpdateProgress_Value.Text = "DONE"
 
@@ -700,7 +708,18 @@ Module modInternet
         If strLanguage = "CZ" Then prLogging(fnDT() & " - stahovani dokonceno")
 
         'procedure - unzip
-        prUnZIPFile(strDownload_Folder, strDownload_FileName)
+        If strDownload_FileName.EndsWith(".zip", StringComparison.OrdinalIgnoreCase) Then
+            prUnZIPFile(strDownload_Folder, strDownload_FileName)
+        Else
+            'form - update - close
+            frmDownload.Close()
+
+            'COM port - close
+            prCOMPort_Close()
+
+            'update install - procedure
+            prInstallUpdateFile()
+        End If
 
     End Sub
 
@@ -1094,7 +1113,7 @@ Module modInternet
             If My.Computer.FileSystem.FileExists(strDownload_Folder & "\version.xml") Then My.Computer.FileSystem.DeleteFile(strDownload_Folder & "\version.xml")
 
             'conndition - download
-            If fnURLExist("https://www.vendor-site.example/dynamic/software/version.xml", 1000, "", "") Then
+            If fnURLExist("https://www.vendor-site.example/dynamic/software//SW/version.xml", 1000, "", "") Then
 
                 'library - exist
                 If Not blnLibraryExist_NET Then
