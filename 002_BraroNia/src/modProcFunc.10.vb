@@ -110,8 +110,8 @@ Partial Module modProcFunc
                 .cnstSpeedSpeed_Step_Setting = cboxModeSpeedStep_Speed.SelectedIndex
                 .cnstSpeedTeeth_Step_Setting = cboxModeSpeedStep_Teeth.SelectedIndex
                 .cnstSpeedFrequency_Range_Setting = cboxModeSpeedRange_Frequency.SelectedIndex
-                .cnstSpeedSpeed_Range_Setting = cboxModeSpeedRange_Frequency.SelectedIndex
-                .cnstSpeedTeeth_Range_Setting = cboxModeSpeedRange_Frequency.SelectedIndex
+                .cnstSpeedSpeed_Range_Setting = cboxModeSpeedRange_Speed.SelectedIndex
+                .cnstSpeedTeeth_Range_Setting = cboxModeSpeedRange_Teeth.SelectedIndex
                 .cnstSpeedInputFrequency = CUShort(rbtnModeSpeed_Frequency.Checked)
                 .cnstSpeedInputSpeedTeeth = CUShort(rbtnModeSpeed_SpeedTeeth.Checked)
 

@@ -180,8 +180,8 @@ Partial Module modProcFunc
                 cboxModeSpeedStep_Teeth.SelectedIndex = .cnstSpeedTeeth_Step_Setting
 
                 cboxModeSpeedRange_Frequency.SelectedIndex = .cnstSpeedFrequency_Range_Setting
-                cboxModeSpeedRange_Frequency.SelectedIndex = .cnstSpeedSpeed_Range_Setting
-                cboxModeSpeedRange_Frequency.SelectedIndex = .cnstSpeedTeeth_Range_Setting
+                cboxModeSpeedRange_Speed.SelectedIndex = .cnstSpeedSpeed_Range_Setting
+                cboxModeSpeedRange_Teeth.SelectedIndex = .cnstSpeedTeeth_Range_Setting
 
                 ' If both radio buttons share a container, checking one clears the other. When
                 ' both defaults are True, the later line wins and SpeedTeeth ends up checked.
