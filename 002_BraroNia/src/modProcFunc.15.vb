@@ -420,10 +420,9 @@ Partial Module modProcFunc
 
                 Dim iIndex As Integer
 
-                ' This list stops one column earlier than the calculator output list, at
-                ' cnstCalculatorOutput_Max - 1. A row's last filled column only appears here if it
-                ' lies below that bound.
-                For iIndex = 1 To cnstCalculatorOutput_Max - 1
+                ' This list runs to cnstCalculatorOutput_Max inclusive, like the calculator output
+                ' list, so a row's last filled column appears here too.
+                For iIndex = 1 To cnstCalculatorOutput_Max
                     Select Case strUnit
                         Case "Metric"
                             If arrCalculator(iInput, iIndex).sUnit_EU <> "" Then .Items.Add(arrCalculator(iInput, iIndex).sUnit_EU)
