@@ -174,7 +174,7 @@ Partial Module modProcFunc
                     ' Linear map from displacement to voltage, e.g. value 0 to 2, voltage -2 to
                     ' -18 gives -8 per unit, so 1 becomes -10. Value max must differ from value
                     ' min or the Decimal division throws.
-                    BVvalue = numRampSetup_Value_Min.Value * numRampSetup_Voltage_Min.Value * -1 + numRampSetup_Voltage_Min.Value + ((numRampSetup_Voltage_Max.Value - numRampSetup_Voltage_Min.Value) / (numRampSetup_Value_Max.Value - numRampSetup_Value_Min.Value)) * arrValue(cnt1)
+                    BVvalue = numRampSetup_Value_Min.Value * ((numRampSetup_Voltage_Max.Value - numRampSetup_Voltage_Min.Value) / (numRampSetup_Value_Max.Value - numRampSetup_Value_Min.Value)) * -1 + numRampSetup_Voltage_Min.Value + ((numRampSetup_Voltage_Max.Value - numRampSetup_Voltage_Min.Value) / (numRampSetup_Value_Max.Value - numRampSetup_Value_Min.Value)) * arrValue(cnt1)
 
                     arrRampConfiguration(cnt1 + 1).sSignalActive = True
                     arrRampConfiguration(cnt1 + 1).sSignalFrequency = numModeSignal_Frequency.Value
