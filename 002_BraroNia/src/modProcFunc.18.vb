@@ -110,10 +110,10 @@ Partial Module modProcFunc
         ' "..._Position_Up" does not end with "RampConfiguration_Position", so these checks never
         ' overlap.
         If sControlName.EndsWith("RampConfiguration_Position_Up") Then
-            trackbarRampConfiguration_Position.Value = trackbarRampConfiguration_Position.Value + 1
+            trackbarRampConfiguration_Position.Value = Math.Min(trackbarRampConfiguration_Position.Maximum, trackbarRampConfiguration_Position.Value + 1)
         End If
         If sControlName.EndsWith("RampConfiguration_Position_Down") Then
-            trackbarRampConfiguration_Position.Value = trackbarRampConfiguration_Position.Value - 1
+            trackbarRampConfiguration_Position.Value = Math.Max(trackbarRampConfiguration_Position.Minimum, trackbarRampConfiguration_Position.Value - 1)
         End If
     End Sub
     Public Sub prRampConfiguration_Prepare()
