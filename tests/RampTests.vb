@@ -102,4 +102,28 @@ Public Class RampTests
                    End Sub)
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Ramp_AShortRampInAdvancedModeShowsItsSteps()
+        Dim dStepTotal As Decimal = app.Ui(Function() numRampConfiguration_StepTotal.Value)
+        app.Ui(Sub()
+                   prAdministrator_EnableAll()                                            'no device: admin mode sends nowhere
+                   app.Form.tabHardwareMode.SelectedTab = app.Form.tabHardwareMode_Signal
+                   app.Form.mnuMenu_Ramp.PerformClick()
+                   numRampConfiguration_StepTotal.Value = 3                              'fewer steps than the five advanced slots
+                   rbtnRampConfiguration_Mode_Advanced.PerformClick()
+                   trackbarRampConfiguration_Position.Value = 3
+               End Sub)
+        Try
+            Assert.Equal({"1", "2", "3", "", ""}, app.Ui(Function() Enumerable.Range(1, 5).Select(Function(i) lblModeSignal_RampStep(i, 1).Text).ToArray()))
+            Assert.NotEqual("", app.Ui(Function() lblModeSignal_RampStepInfo(3, 1).Text))  'the current step
+        Finally
+            app.Ui(Sub()
+                       rbtnRampConfiguration_Mode_Basic.PerformClick()
+                       numRampConfiguration_StepTotal.Value = dStepTotal
+                       app.Form.mnuMenu_Ramp.PerformClick()
+                       prAdministrator_DisableAll()
+                   End Sub)
+        End Try
+    End Sub
 End Class

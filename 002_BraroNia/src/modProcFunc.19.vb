@@ -171,18 +171,18 @@ Partial Module modProcFunc
                 End If
 
                 ' The info texts are set only after all slot numbers are written, because they are
-                ' derived by reading the slot text back as UInt16. Every slot checked here must
-                ' therefore hold digits. Slot 1 shows step 1 only in the short and start windows.
+                ' derived by reading the slot text back as UInt16. Every slot converted here must
+                ' therefore hold digits, so empty slots are skipped. Slot 1 shows step 1 only in the short and start windows.
                 If CType(lblModeSignal_RampStep(1, 1).Text, UInt16) = 1 Then lblModeSignal_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
                 ' The last slot shows the final step only in the end window, or in the short
                 ' branch when sStepTotal equals iRampConfiguration_Step_MaxVisible.
-                If CType(lblModeSignal_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSignal_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
+                If lblModeSignal_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text <> "" AndAlso CType(lblModeSignal_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSignal_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
 
                 ' The current-step text is written after First and Last, so it replaces them when
                 ' they share a slot. Example: at position 1, slot 1 reads as the current step, not
                 ' the first.
                 For j As Integer = 1 To iRampConfiguration_Step_MaxVisible
-                    If CType(lblModeSignal_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSignal_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
+                    If lblModeSignal_RampStep(j, 1).Text <> "" AndAlso CType(lblModeSignal_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSignal_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
                 Next
 
             'SIGNAL_DC =======================================================
@@ -323,10 +323,10 @@ Partial Module modProcFunc
                 ' are written. The current-step label is written last so it wins over First and
                 ' Last.
                 If CType(lblModeSignalDC_RampStep(1, 1).Text, UInt16) = 1 Then lblModeSignalDC_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
-                If CType(lblModeSignalDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSignalDC_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
+                If lblModeSignalDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text <> "" AndAlso CType(lblModeSignalDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSignalDC_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
 
                 For j As Integer = 1 To iRampConfiguration_Step_MaxVisible
-                    If CType(lblModeSignalDC_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSignalDC_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
+                    If lblModeSignalDC_RampStep(j, 1).Text <> "" AndAlso CType(lblModeSignalDC_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSignalDC_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
                 Next
 
             'SPEED ====================================================
@@ -465,10 +465,10 @@ Partial Module modProcFunc
                 ' converted back to UInt16. The current-step label is written last and replaces
                 ' First or Last in a shared slot.
                 If CType(lblModeSpeed_RampStep(1, 1).Text, UInt16) = 1 Then lblModeSpeed_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
-                If CType(lblModeSpeed_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSpeed_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
+                If lblModeSpeed_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text <> "" AndAlso CType(lblModeSpeed_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeSpeed_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
 
                 For j As Integer = 1 To iRampConfiguration_Step_MaxVisible
-                    If CType(lblModeSpeed_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSpeed_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
+                    If lblModeSpeed_RampStep(j, 1).Text <> "" AndAlso CType(lblModeSpeed_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeSpeed_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
                 Next
 
             'CURRENT_DC =======================================================
@@ -608,10 +608,10 @@ Partial Module modProcFunc
                 ' These lines read the written slot numbers back as UInt16. The current-step label
                 ' comes last and replaces First or Last in a shared slot.
                 If CType(lblModeCurrentDC_RampStep(1, 1).Text, UInt16) = 1 Then lblModeCurrentDC_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
-                If CType(lblModeCurrentDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeCurrentDC_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
+                If lblModeCurrentDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text <> "" AndAlso CType(lblModeCurrentDC_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeCurrentDC_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
 
                 For j As Integer = 1 To iRampConfiguration_Step_MaxVisible
-                    If CType(lblModeCurrentDC_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeCurrentDC_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
+                    If lblModeCurrentDC_RampStep(j, 1).Text <> "" AndAlso CType(lblModeCurrentDC_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeCurrentDC_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
                 Next
 
             'CURRENT ====================================================
@@ -750,11 +750,11 @@ Partial Module modProcFunc
                 ' converted back to UInt16. The current-step label is written last and wins over
                 ' First and Last.
                 If CType(lblModeCurrent_RampStep(1, 1).Text, UInt16) = 1 Then lblModeCurrent_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
-                If CType(lblModeCurrent_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeCurrent_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
+                If lblModeCurrent_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text <> "" AndAlso CType(lblModeCurrent_RampStep(iRampConfiguration_Step_MaxVisible, 1).Text, UInt16) = iRampConfiguration.sStepTotal Then lblModeCurrent_RampStepInfo(iRampConfiguration_Step_MaxVisible, 1).Text = resLanguageResource.RampSetup_Position_Last
 
                 For j As Integer = 1 To iRampConfiguration_Step_MaxVisible
 
-                    If CType(lblModeCurrent_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeCurrent_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
+                    If lblModeCurrent_RampStep(j, 1).Text <> "" AndAlso CType(lblModeCurrent_RampStep(j, 1).Text, UInt16) = iRampConfiguration.sStepPosition Then lblModeCurrent_RampStepInfo(j, 1).Text = resLanguageResource.RampSetup_Position_Actual
 
                 Next
 
