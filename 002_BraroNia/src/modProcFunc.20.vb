@@ -23,7 +23,7 @@ Public Sub prRampConfiguration_Basic_PrepareIndex()
 				lblModeSignal_RampStep(loop1, 1).Text = ""
 				lblModeSignal_RampStepInfo(loop1, 1).Text = ""
 				lblModeSignal_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
-				lblModeSignal_RampStepInfo(1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
+				lblModeSignal_RampStepInfo(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				chkboxModeSignal_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				panModeSignal_Ramp(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 			Next loop1
@@ -152,7 +152,7 @@ Public Sub prRampConfiguration_Basic_PrepareIndex()
 				lblModeSignalDC_RampStep(loop1, 1).Text = ""
 				lblModeSignalDC_RampStepInfo(loop1, 1).Text = ""
 				lblModeSignalDC_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
-				lblModeSignalDC_RampStepInfo(1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
+				lblModeSignalDC_RampStepInfo(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				chkboxModeSignalDC_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				panModeSignalDC_Ramp(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 			Next loop1
@@ -265,7 +265,7 @@ Public Sub prRampConfiguration_Basic_PrepareIndex()
 				lblModeSpeed_RampStep(loop1, 1).Text = ""
 				lblModeSpeed_RampStepInfo(loop1, 1).Text = ""
 				lblModeSpeed_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
-				lblModeSpeed_RampStepInfo(1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
+				lblModeSpeed_RampStepInfo(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				chkboxModeSpeed_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				panModeSpeed_Ramp(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 			Next loop1
@@ -377,7 +377,7 @@ Public Sub prRampConfiguration_Basic_PrepareIndex()
 				lblModeCurrentDC_RampStep(loop1, 1).Text = ""
 				lblModeCurrentDC_RampStepInfo(loop1, 1).Text = ""
 				lblModeCurrentDC_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
-				lblModeCurrentDC_RampStepInfo(1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
+				lblModeCurrentDC_RampStepInfo(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				chkboxModeCurrentDC_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				panModeCurrentDC_Ramp(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 			Next loop1
@@ -489,7 +489,7 @@ Public Sub prRampConfiguration_Basic_PrepareIndex()
 				lblModeCurrent_RampStep(loop1, 1).Text = ""
 				lblModeCurrent_RampStepInfo(loop1, 1).Text = ""
 				lblModeCurrent_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
-				lblModeCurrent_RampStepInfo(1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
+				lblModeCurrent_RampStepInfo(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				chkboxModeCurrent_RampStep(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 				panModeCurrent_Ramp(loop1, 1).BackColor = cnstRampConfiguration_Step_Color_NonActive
 			Next loop1
