@@ -237,17 +237,24 @@ Partial Module modProcFunc
                 If arrRampConfiguration(iStepPosition).sSignalActive = True Then
                     ' Every field is assigned before prValuesSend, so the send sees the whole step
                     ' and not a mix of old and new values.
-                    numModeSignal_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sSignalFrequency)
-                    numModeSignal_Amplitude.Value = CDec(arrRampConfiguration(iStepPosition).sSignalAmplitude)
-                    cboxModeSignal_SignalShape.Text = arrRampConfiguration(iStepPosition).sSignalShape
-                    numModeSignal_DCOffset.Value = CDec(arrRampConfiguration(iStepPosition).sSignalDCOffset)
-                    numModeSignal_KeyAngle.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyAngle)
-                    numModeSignal_KeyPulseLength.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyPulseLength)
-                    numModeSignal_Order.Value = CDec(arrRampConfiguration(iStepPosition).sSignalOrder)
-                    numModeSignal_KeyLevelHigh.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyLevelHigh)
-                    numModeSignal_KeyLevelLow.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyLevelLow)
-                    'Procedure - send values
-                    frmMain.prValuesSend()
+                    If fnRampValueInRange(numModeSignal_Frequency, arrRampConfiguration(iStepPosition).sSignalFrequency) And fnRampValueInRange(numModeSignal_Amplitude, arrRampConfiguration(iStepPosition).sSignalAmplitude) _
+                        And fnRampValueInRange(numModeSignal_DCOffset, arrRampConfiguration(iStepPosition).sSignalDCOffset) And fnRampValueInRange(numModeSignal_KeyAngle, arrRampConfiguration(iStepPosition).sSignalKeyAngle) _
+                        And fnRampValueInRange(numModeSignal_KeyPulseLength, arrRampConfiguration(iStepPosition).sSignalKeyPulseLength) And fnRampValueInRange(numModeSignal_Order, arrRampConfiguration(iStepPosition).sSignalOrder) _
+                        And fnRampValueInRange(numModeSignal_KeyLevelHigh, arrRampConfiguration(iStepPosition).sSignalKeyLevelHigh) And fnRampValueInRange(numModeSignal_KeyLevelLow, arrRampConfiguration(iStepPosition).sSignalKeyLevelLow) Then
+                        numModeSignal_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sSignalFrequency)
+                        numModeSignal_Amplitude.Value = CDec(arrRampConfiguration(iStepPosition).sSignalAmplitude)
+                        cboxModeSignal_SignalShape.Text = arrRampConfiguration(iStepPosition).sSignalShape
+                        numModeSignal_DCOffset.Value = CDec(arrRampConfiguration(iStepPosition).sSignalDCOffset)
+                        numModeSignal_KeyAngle.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyAngle)
+                        numModeSignal_KeyPulseLength.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyPulseLength)
+                        numModeSignal_Order.Value = CDec(arrRampConfiguration(iStepPosition).sSignalOrder)
+                        numModeSignal_KeyLevelHigh.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyLevelHigh)
+                        numModeSignal_KeyLevelLow.Value = CDec(arrRampConfiguration(iStepPosition).sSignalKeyLevelLow)
+                        'Procedure - send values
+                        frmMain.prValuesSend()
+                    Else
+                        MessageBox.Show(strMessage, My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                 Else
                     MessageBox.Show(strMessage, My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -313,17 +320,24 @@ Partial Module modProcFunc
                 If arrRampConfiguration(iStepPosition).sCurrentActive = True Then
                     ' As in SIGNAL, every field is set before prValuesSend so the device gets the
                     ' complete step in one send.
-                    numModeCurrent_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentFrequency)
-                    numModeCurrent_Amplitude.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentAmplitude)
-                    cboxModeCurrent_SignalShape.Text = arrRampConfiguration(iStepPosition).sCurrentShape
-                    numModeCurrent_DCOffset.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentDCOffset)
-                    numModeCurrent_KeyAngle.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyAngle)
-                    numModeCurrent_KeyPulseLength.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyPulseLength)
-                    numModeCurrent_Order.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentOrder)
-                    numModeCurrent_KeyLevelHigh.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyLevelHigh)
-                    numModeCurrent_KeyLevelLow.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyLevelLow)
-                    'Procedure - send values
-                    frmMain.prValuesSend()
+                    If fnRampValueInRange(numModeCurrent_Frequency, arrRampConfiguration(iStepPosition).sCurrentFrequency) And fnRampValueInRange(numModeCurrent_Amplitude, arrRampConfiguration(iStepPosition).sCurrentAmplitude) _
+                        And fnRampValueInRange(numModeCurrent_DCOffset, arrRampConfiguration(iStepPosition).sCurrentDCOffset) And fnRampValueInRange(numModeCurrent_KeyAngle, arrRampConfiguration(iStepPosition).sCurrentKeyAngle) _
+                        And fnRampValueInRange(numModeCurrent_KeyPulseLength, arrRampConfiguration(iStepPosition).sCurrentKeyPulseLength) And fnRampValueInRange(numModeCurrent_Order, arrRampConfiguration(iStepPosition).sCurrentOrder) _
+                        And fnRampValueInRange(numModeCurrent_KeyLevelHigh, arrRampConfiguration(iStepPosition).sCurrentKeyLevelHigh) And fnRampValueInRange(numModeCurrent_KeyLevelLow, arrRampConfiguration(iStepPosition).sCurrentKeyLevelLow) Then
+                        numModeCurrent_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentFrequency)
+                        numModeCurrent_Amplitude.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentAmplitude)
+                        cboxModeCurrent_SignalShape.Text = arrRampConfiguration(iStepPosition).sCurrentShape
+                        numModeCurrent_DCOffset.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentDCOffset)
+                        numModeCurrent_KeyAngle.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyAngle)
+                        numModeCurrent_KeyPulseLength.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyPulseLength)
+                        numModeCurrent_Order.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentOrder)
+                        numModeCurrent_KeyLevelHigh.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyLevelHigh)
+                        numModeCurrent_KeyLevelLow.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentKeyLevelLow)
+                        'Procedure - send values
+                        frmMain.prValuesSend()
+                    Else
+                        MessageBox.Show(strMessage, My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    End If
                 Else
                     MessageBox.Show(strMessage, My.Settings.cnstApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
@@ -331,5 +345,9 @@ Partial Module modProcFunc
         End Select
 
     End Sub
+
+    Private Function fnRampValueInRange(ByVal numControl As NumericUpDown, ByVal sValue As Single) As Boolean
+        Return CDec(sValue) >= numControl.Minimum And CDec(sValue) <= numControl.Maximum
+    End Function
 
 End Module
