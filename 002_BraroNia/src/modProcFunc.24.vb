@@ -134,7 +134,7 @@ Partial Module modProcFunc
             ' that place makes CInt throw.
             Dim iPosition As Integer = CInt(Left(Right(sTmp, 3), 1))
 
-            If sTmp.Contains("ModeSignal") Then
+            If sTmp.Contains("ModeSignal") And Not sTmp.Contains("ModeSignalDC") Then
                 If sTmp.Contains("Step") Then
                     ' A step whose number label is empty is not captured, and no box is checked
                     ' for it.
@@ -195,7 +195,7 @@ Partial Module modProcFunc
                 End If
             End If
 
-            If sTmp.Contains("ModeCurrent") Then
+            If sTmp.Contains("ModeCurrent") And Not sTmp.Contains("ModeCurrentDC") Then
                 ' This block needs "Step_1" in the name, where the other modes need only "Step".
                 If sTmp.Contains("Step_1") Then
                     If lblModeCurrent_RampStep(iPosition, 1).Text <> "" Then
@@ -249,7 +249,7 @@ Partial Module modProcFunc
 
         If sender_Name.Contains("Calculator") Then
             If sender_Name.EndsWith("Input") Then numCalculatorInput.Increment = sender_Text
-            If sender_Name.EndsWith("Output") Then numCalculatorOutput.Increment = sender_Text
+            If sender_Name.EndsWith("Output") And Not sender_Name.Contains("CalculatorSignalDC") And Not sender_Name.Contains("CalculatorCurrentDC") Then numCalculatorOutput.Increment = sender_Text
             If sender_Name.EndsWith("Frequency") Then
                 ' Both frequency spinners get the new step, whichever box changed.
                 numModeSignal_Frequency.Increment = sender_Text
@@ -274,7 +274,7 @@ Partial Module modProcFunc
             If sender_Name.EndsWith("Output") Then numCalculatorCurrentDCValue_Output.Increment = sender_Text
         End If
 
-        If sender_Name.Contains("ModeSignal") Then
+        If sender_Name.Contains("ModeSignal") And Not sender_Name.Contains("ModeSignalDC") Then
 
             If sender_Name.EndsWith("Frequency") Then
                 numModeSignal_Frequency.Increment = sender_Text
