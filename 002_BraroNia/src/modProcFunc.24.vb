@@ -563,7 +563,7 @@ Partial Module modProcFunc
 
             cboxSensor_Edit_INUnit.BeginUpdate()
             cboxSensor_Edit_INUnit.Items.Clear()
-            For i = 1 To cnstCalculatorInput_Max
+            For i = 0 To cnstCalculatorInput_Max
                 ' Only "Metric" and "Imperial" fill the unit list; any other strUnit value leaves
                 ' it empty.
                 Select Case strUnit

@@ -99,7 +99,7 @@ Partial Module modProcFunc
                     End If
                     Call prSensorCreate_Output(cboxSensor_Edit_INUnit.SelectedIndex, 1)
                 Case "Imperial"
-                    If cboxSensor_Edit_INUnit.Text <> arrCalculator((cboxSensor_Edit_INUnit.SelectedIndex + 1), 0).sUnit_US Then
+                    If cboxSensor_Edit_INUnit.Text <> arrCalculator(cboxSensor_Edit_INUnit.SelectedIndex, 0).sUnit_US Then
                         Call prSensorCreate_Input(cboxSensor_Edit_INUnit.SelectedIndex)
                     End If
                     Call prSensorCreate_Output(cboxSensor_Edit_INUnit.SelectedIndex, 1)
