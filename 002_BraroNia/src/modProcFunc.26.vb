@@ -95,7 +95,7 @@ Partial Module modProcFunc
         Try
 
             'Precteni binarniho souboru
-            Dim reader As New BinaryReader(File.Open(sDataFile, FileMode.Open))
+            Using reader As New BinaryReader(File.Open(sDataFile, FileMode.Open, FileAccess.Read, FileShare.Read))
 
             'Poslani dat do COM portu
             frmMain.COMPort.Write(reader.ReadBytes(sFirmwareSize), 0, sFirmwareSize)
@@ -110,6 +110,7 @@ Partial Module modProcFunc
             'Uvolneni pameti
             reader.Close()
             sDataFile = Nothing
+            End Using
 
         Catch ex As Exception
             prError_Information()
