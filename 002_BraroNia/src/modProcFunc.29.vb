@@ -378,10 +378,10 @@ Partial Module modProcFunc
 
         End Select
 
-        ' This check reads genSignalKeyPulseLength in both modes. When it is zero, the label is
+        ' This check reads the pulse length of the mode being shown. When it is zero, the label is
         ' forced to "1" with unit ms, overriding the value written above. Any other value is shown
         ' as a percentage.
-        If genSignalKeyPulseLength = 0 Then
+        If (txtHardwareMode = "CURRENT" AndAlso genCurrentKeyPulseLength = 0) OrElse (txtHardwareMode <> "CURRENT" AndAlso genSignalKeyPulseLength = 0) Then
             lblSignal_KeyPulseLength_Unit.Text = "ms"
             lblSignal_KeyPulseLength_Value.Text = "1"
         Else
