@@ -212,17 +212,17 @@ Partial Module modProcFunc
         If modVariable.strLanguage = "CZ" Then prLogging(fnDT() & " - error end - chyba konec")
     End Sub
     ''' <summary>
-    ''' The date and the time are read separately. If midnight passes between the two reads, the
-    ''' earlier date is paired with the later time.
+    ''' The date and the time are taken from a single clock read, so they always belong to the
+    ''' same moment.
     ''' </summary>
     Public Function fnDT() As String
-        fnDT = Format(Date.Today, "yyyy-MM-dd") & " " & Format(Date.Now, "HH:mm:ss")
+        fnDT = Format(Date.Now, "yyyy-MM-dd HH:mm:ss")
     End Function
     ''' <summary>
     ''' Same pattern as fnDT but without separators, so the result can be used in a file name and
     ''' sorts by time.
     ''' </summary>
     Public Function fnDT_FileName() As String
-        fnDT_FileName = Format(Date.Today, "yyyyMMdd") & "_" & Format(Date.Now, "HHmmss")
+        fnDT_FileName = Format(Date.Now, "yyyyMMdd_HHmmss")
     End Function
 End Module
