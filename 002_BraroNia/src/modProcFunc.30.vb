@@ -350,8 +350,8 @@ Partial Module modProcFunc
                             For index = 250 To 499
                                 .Series.Item("Signal").Points.AddY((1) * genSignalAmplitude / 1000 + genSignalDCoffset)    '250 - 499
                             Next
-                            For index = 499 To 749
-                                .Series.Item("Signal").Points.AddY((-1) * genSignalAmplitude / 1000 + genSignalDCoffset)   '499 - 749
+                            For index = 500 To 749
+                                .Series.Item("Signal").Points.AddY((-1) * genSignalAmplitude / 1000 + genSignalDCoffset)   '500 - 749
                             Next
                             For index = 750 To 999
                                 .Series.Item("Signal").Points.AddY((-1) * genSignalAmplitude / 1000 + genSignalDCoffset)   '750 - 999
@@ -375,7 +375,7 @@ Partial Module modProcFunc
                                 ' edge.
                                 .Series.Item("Signal").Points.AddY(2 * genSignalAmplitude / 1000 + (-1 * genSignalAmplitude / 1000 / 250.0 * index) + genSignalDCoffset)
                             Next
-                            For index = 499 To 749
+                            For index = 500 To 749
                                 .Series.Item("Signal").Points.AddY(2 * genSignalAmplitude / 1000 + (-1 * genSignalAmplitude / 1000 / 250.0 * index) + genSignalDCoffset)
                             Next
                             For index = 750 To 999
@@ -398,7 +398,7 @@ Partial Module modProcFunc
                             For index = 250 To 499
                                 .Series.Item("Signal").Points.AddY(genSignalAmplitude / 1000 / 500.0 * index + genSignalDCoffset)
                             Next
-                            For index = 499 To 749
+                            For index = 500 To 749
                                 ' Subtracting 2A drops the ramp from +A back to -A near index 500.
                                 ' The ramp then climbs again and reaches +A/2 at 1250.
                                 .Series.Item("Signal").Points.AddY(genSignalAmplitude / 1000 / 500.0 * index - 2 * genSignalAmplitude / 1000 + genSignalDCoffset)
@@ -418,7 +418,7 @@ Partial Module modProcFunc
                         ' read from the end of the period (index + 1000), and indices from 1000 on
                         ' read from its start (index - 1000), so the preview wraps around.
                         Case My.Settings.cnstSignalShape_UserSignal
-                            For index = -250 To 0
+                            For index = -250 To -1
                                 ' The samples are scaled relative to the maximum amplitude
                                 ' setting. A sample equal to cnstSignalAmplitude_Max plots at
                                 ' exactly amplitude / 1000 V above the offset, and a sample of
@@ -728,8 +728,8 @@ Partial Module modProcFunc
                             For index = 250 To 499
                                 .Series.Item("Signal").Points.AddY((1) * genCurrentAmplitude + genCurrentDCoffset)    '250 - 499
                             Next
-                            For index = 499 To 749
-                                .Series.Item("Signal").Points.AddY((-1) * genCurrentAmplitude + genCurrentDCoffset)   '499 - 749
+                            For index = 500 To 749
+                                .Series.Item("Signal").Points.AddY((-1) * genCurrentAmplitude + genCurrentDCoffset)   '500 - 749
                             Next
                             For index = 750 To 999
                                 .Series.Item("Signal").Points.AddY((-1) * genCurrentAmplitude + genCurrentDCoffset)   '750 - 999
@@ -749,7 +749,7 @@ Partial Module modProcFunc
                             For index = 250 To 499
                                 .Series.Item("Signal").Points.AddY(2 * genCurrentAmplitude + ((-1 * genCurrentAmplitude / 250.0) * index) + genCurrentDCoffset)
                             Next
-                            For index = 499 To 749
+                            For index = 500 To 749
                                 .Series.Item("Signal").Points.AddY(2 * genCurrentAmplitude + ((-1 * genCurrentAmplitude / 250.0) * index) + genCurrentDCoffset)
                             Next
                             For index = 750 To 999
@@ -768,7 +768,7 @@ Partial Module modProcFunc
                             For index = 250 To 499
                                 .Series.Item("Signal").Points.AddY(genCurrentAmplitude / 500.0 * index + genCurrentDCoffset)
                             Next
-                            For index = 499 To 749
+                            For index = 500 To 749
                                 .Series.Item("Signal").Points.AddY(genCurrentAmplitude / 500.0 * index - 2 * genCurrentAmplitude + genCurrentDCoffset)
                             Next
                             For index = 750 To 999
@@ -782,7 +782,7 @@ Partial Module modProcFunc
                                 .Series.Item("Signal").Points.AddY(genCurrentDCoffset)
                             Next
                         Case My.Settings.cnstSignalShape_UserSignal
-                            For index = -250 To 0
+                            For index = -250 To -1
                                 ' The samples are scaled against cnstCurrentAmplitude_Max instead
                                 ' of the voltage maximum. A sample equal to that maximum plots at
                                 ' the full current amplitude above the offset.
