@@ -221,7 +221,7 @@ Partial Module modProcFunc
             .ChartAreas("Ramp").AxisY.LabelStyle.Interval = (iRampMaxValue - iRampMinValue) / 10
             ' The padding is ten percent of each limit itself, not of the span. Example: a min of
             ' -20 and a max of 50 give an axis from -22 to 55. A min of 0 stays at 0.
-            .ChartAreas("Ramp").AxisY.Minimum = iRampMinValue - (iRampMinValue * 0.1)
+            .ChartAreas("Ramp").AxisY.Minimum = iRampMinValue + (iRampMinValue * 0.1)
             .ChartAreas("Ramp").AxisY.Maximum = iRampMaxValue + (iRampMaxValue * 0.1)
 
             .ChartAreas("Ramp").AxisY.MajorGrid.Interval = (iRampMaxValue - iRampMinValue) / 10
@@ -259,10 +259,10 @@ Partial Module modProcFunc
 
                 chrtRampOverview.ChartAreas("Ramp").AxisY.Title = lblModeSignal_Frequency.Text & "[" & lblModeSignalUnit_Frequency.Text & "], " & lblModeSignal_KeyAngle.Text & "[" & lblModeSignalUnit_KeyAngle.Text & "]"
                 chrtRampOverview.ChartAreas("Ramp").AxisY2.Title = lblModeSignal_Amplitude.Text & "[" & lblModeSignalUnit_Amplitude.Text & "], " & lblModeSignal_DCOffset.Text & "[" & lblModeSignalUnit_DCOffset.Text & "]"
-                chrtRampOverview.Series("Signal_1").LegendText = lblModeCurrent_Frequency.Text
-                chrtRampOverview.Series("Signal_2").LegendText = lblModeCurrent_Amplitude.Text
-                chrtRampOverview.Series("Signal_3").LegendText = lblModeCurrent_DCOffset.Text
-                chrtRampOverview.Series("Signal_4").LegendText = lblModeCurrent_KeyAngle.Text
+                chrtRampOverview.Series("Signal_1").LegendText = lblModeSignal_Frequency.Text
+                chrtRampOverview.Series("Signal_2").LegendText = lblModeSignal_Amplitude.Text
+                chrtRampOverview.Series("Signal_3").LegendText = lblModeSignal_DCOffset.Text
+                chrtRampOverview.Series("Signal_4").LegendText = lblModeSignal_KeyAngle.Text
 
                 ' Only active steps are plotted, and each value only when it is above its minimum
                 ' setting. A skipped value adds no point, so that line runs straight from the
