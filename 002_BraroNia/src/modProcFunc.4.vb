@@ -35,7 +35,7 @@ Partial Module modProcFunc
         Else
             ' An exact number of days drops the clock part, so 172800 gives "2 days".
             If iHours = 0 And iMinutes = 0 And iSeconds = 0 Then
-                If strLanguage = "EN" Then
+                If strLanguage <> "CZ" Then
                     Select Case iDays
                         Case 1
                             strTime = CStr(iDays) + " day"
@@ -56,7 +56,7 @@ Partial Module modProcFunc
                     End Select
                 End If
             Else
-                If strLanguage = "EN" Then
+                If strLanguage <> "CZ" Then
                     Select Case iDays
                         Case 1
                             strTime = CStr(iDays) + " day   " + Right("00" + CStr(iHours), 2) + " : " + Right("00" + CStr(iMinutes), 2) + " : " + Right("00" + CStr(iSeconds), 2)
