@@ -40,7 +40,7 @@ Partial Module modProcFunc
         strToolTip_ModeSignalDC_DCOffset = lblModeSignalDC_DCOffset.Text & " - " & "<" & My.Settings.cnstSignalDCDCOffset_Min & " ... " & My.Settings.cnstSignalDCDCOffset_Max & " V DC" & ">"
 
         ' Speed Mode
-        strToolTip_ModeSpeed_Frequency = lblModeSignal_Frequency.Text & " - " & "<" & My.Settings.cnstSignalFrequency_Min & " ... " & My.Settings.cnstSignalFrequency_Max & " Hz" & ">"
+        strToolTip_ModeSpeed_Frequency = lblModeSpeed_Frequency.Text & " - " & "<" & My.Settings.cnstSignalFrequency_Min & " ... " & My.Settings.cnstSignalFrequency_Max & " Hz" & ">"
         ' Speed and teeth have their own limits; teeth carries no unit.
         strToolTip_ModeSpeed_Speed = lblModeSpeed_Speed.Text & " - " & "<" & My.Settings.cnstSpeedSpeed_Min & " ... " & My.Settings.cnstSpeedSpeed_Max & " rpm" & ">"
         strToolTip_ModeSpeed_Teeth = lblModeSpeed_Teeth.Text & " - " & "<" & My.Settings.cnstSpeedTeeth_Min & " ... " & My.Settings.cnstSpeedTeeth_Max & ">"
