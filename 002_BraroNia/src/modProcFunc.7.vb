@@ -37,6 +37,9 @@ Partial Module modProcFunc
         btnAdministration_Firmware.Enabled = True
         blnFunctionEnable_IO_AC = True
         blnFunctionEnable_WD = True
+        If Not frmMain.tabHardwareMode.TabPages.Contains(frmMain.tabHardwareMode_Current) Then
+            frmMain.tabHardwareMode.TabPages.Insert(frmMain.tabHardwareMode.TabPages.IndexOf(frmMain.tabHardwareMode_CurrentDC) + 1, frmMain.tabHardwareMode_Current)
+        End If
         blnFunctionEnable_RE = True
         blnFunctionEnable_FR = True
         blnFunctionEnable_SS = True
@@ -195,8 +198,8 @@ Partial Module modProcFunc
             End If
             blnFunctionEnable_IO_AC = False
             blnFunctionEnable_WD = False
-            ' This removes the page from the TabControl. Nothing here adds it back, and
-            ' prSWFunction_Enable does not restore it.
+            ' This removes the page from the TabControl; prSWFunction_Enable adds it back after
+            ' the current DC page.
             frmMain.tabHardwareMode.TabPages.Remove(frmMain.tabHardwareMode_Current)
             If strLanguage = "EN" Then
                 prLogging(fnDT() & " - software ... remove functions: IO (AC), WD")
@@ -340,6 +343,8 @@ Partial Module modProcFunc
             strDownload_FileName = lstviewAdministration_Firmware.SelectedItems(0).SubItems(1).Text
             If lstviewAdministration_Firmware.SelectedItems(0).SubItems(4).Text = strText_True Then
                 btnAdministration_Firmware.Enabled = True
+            Else
+                btnAdministration_Firmware.Enabled = False
             End If
         Else
             strDownload_FileName = ""
@@ -383,7 +388,7 @@ Partial Module modProcFunc
             End If
 
             'check file of the firmware
-            If IsNumber(strFW_file_size) And strFW_file_size > "0" Or strFW_file_size <> "" Then
+            If IsNumber(strFW_file_size) And strFW_file_size > "0" Then
 
                 If strLanguage = "EN" Then
                     strProgrammer_Message = "Are you sure to send new firmware to FG320 hardware?"
@@ -448,8 +453,11 @@ Partial Module modProcFunc
             fb = New BinaryReader(File.Open(strSource, FileMode.Open))
             ' The whole file goes out in one Write call. CInt limits the size to Int32.MaxValue,
             ' and a larger file throws before anything is written.
-            frmMain.COMPort.Write(fb.ReadBytes(CInt(strFW_file_size)), 0, CInt(strFW_file_size))
-            fb.Close()
+            Try
+                frmMain.COMPort.Write(fb.ReadBytes(CInt(strFW_file_size)), 0, CInt(strFW_file_size))
+            Finally
+                fb.Close()
+            End Try
 
             'for waiting answer is there some errors
             Thread.Sleep(1000)
