@@ -175,13 +175,15 @@ Partial Module modProcFunc
                 strVstup = New StreamReader(strDataFile, True)
 
                 lngMaxPocet = 0
+                uintSearch = 1000 - lngPoradiRadku
+                Try
                 For i = 0 To 999
-                    ' The division is floating point. When the ratio is 2 or more, each line is
-                    ' stored at indices where i Mod ratio is 0 and is repeated until the next one.
+                    ' The division is floating point. When the ratio is 2 or more, a line is read
+                    ' wherever i times the line count passes a multiple of 1000 and is repeated.
                     ' For example, 250 lines gives a ratio of 4, so line k fills indices 4k to
                     ' 4k+3.
                     If 1000 / lngPoradiRadku >= 2 Then
-                        If i Mod (1000 / lngPoradiRadku) = 0 Then
+                        If (i * lngPoradiRadku) Mod 1000 < lngPoradiRadku Or i = 0 Then
                             lngMaxPocet = lngMaxPocet + 1
                             strRadek = strVstup.ReadLine()
                             ' A line that is not a number makes CLng throw, and this procedure has
@@ -214,7 +216,9 @@ Partial Module modProcFunc
                         End If
                     End If
                 Next
+                Finally
                 strVstup.Close()
+                End Try
             End If
         End If
 
@@ -226,16 +230,19 @@ Partial Module modProcFunc
             For i = 0 To 999
                 arrSignalUserFunction_File(i) = 0
             Next
-        Else
+        ElseIf strDataFile <> "" Then
             strVstup = New StreamReader(strDataFile, True)
 
             lngMaxPocet = 0
+            Try
             For i = 0 To 999
                 lngMaxPocet = lngMaxPocet + 1
                 strRadek = strVstup.ReadLine()
                 arrSignalUserFunction_File(i) = CLng(strRadek)
             Next
+            Finally
             strVstup.Close()
+            End Try
         End If
 
         If strLanguage = "EN" Then Call prLogging(fnDT() + " - user function - data file ... " + strDataFile)
