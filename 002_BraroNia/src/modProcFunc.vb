@@ -43,14 +43,18 @@ Partial Module modProcFunc
         If strLanguage = "CZ" Then prLogging(fnDT() & " - administratorsky mod ... zakazan")
     End Sub
     ''' <summary>
-    ''' DoEvents runs only once, before the sleep, so the window stays unresponsive for the whole of
-    ''' iTime. Pending events, including clicks that re-enter other handlers, are processed before
-    ''' the wait and not during it.
+    ''' DoEvents runs repeatedly in short steps until iTime has passed, so the window stays
+    ''' responsive. Pending events, including clicks that re-enter other handlers, are processed
+    ''' during the wait.
     ''' </summary>
     Public Sub prSleep(iTime As Integer)
         'prechod na dalsi proceduru pri cekani aby se dalo na program kliknout a dal se normalni pristup - bez tohoto by program zamrznul
+        Dim swWait As Stopwatch = Stopwatch.StartNew()
         Application.DoEvents()
-        Thread.Sleep(iTime)
+        Do While swWait.ElapsedMilliseconds < iTime
+            Thread.Sleep(1)
+            Application.DoEvents()
+        Loop
     End Sub
     Public Sub prInitialization()
         'inicializace programu pri startu
