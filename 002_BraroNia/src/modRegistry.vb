@@ -3,8 +3,8 @@ Imports Microsoft.Win32
 Module modRegistry
     Public Sub prRegistryCheck()
         Dim RegKey As RegistryKey
-        Dim PortSubkey As RegistryKey
-        Dim DeviceSubkey As RegistryKey
+        Dim PortSubkey As RegistryKey = Nothing
+        Dim DeviceSubkey As RegistryKey = Nothing
         Dim i As Integer
         Dim ii As Integer
         Dim RegistryKeyPort() As String
@@ -16,10 +16,12 @@ Module modRegistry
             RegKey = Registry.LocalMachine.OpenSubKey("Hardware\DeviceMap\SerialComm")
             PortSubkey = RegKey
             ' ReDim with the count allocates one extra slot, which stays Nothing.
-            ReDim RegistryKeyPort(PortSubkey.ValueCount)
-            For i = 0 To PortSubkey.ValueCount - 1
-                RegistryKeyPort(i) = PortSubkey.GetValue(PortSubkey.GetValueNames(i)).ToString
-            Next
+            If PortSubkey IsNot Nothing Then
+                ReDim RegistryKeyPort(PortSubkey.ValueCount)
+                For i = 0 To PortSubkey.ValueCount - 1
+                    RegistryKeyPort(i) = PortSubkey.GetValue(PortSubkey.GetValueNames(i)).ToString
+                Next
+            End If
 
             ' Only ports registered under this USB vendor and product ID belong to the programmer.
             RegKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Enum\USB\VID_0483&PID_5740")
@@ -31,13 +33,14 @@ Module modRegistry
                     ' port.
                     RegKey = Registry.LocalMachine.OpenSubKey("System\CurrentControlSet\Enum\USB\VID_0483&PID_5740\" & DeviceSubkey.GetSubKeyNames(i) & "\Device Parameters")
                     RegistryKeyDevice(i) = RegKey.GetValue("PortName").ToString
+                    RegKey.Close()
                 Next
             End If
 
             ' Reset first so an earlier match or an old list entry does not survive the refresh.
             blnCOMPortCheck = False
             cboxCOMPort.Items.Clear()
-            If DeviceSubkey IsNot Nothing And DeviceSubkey IsNot Nothing Then
+            If PortSubkey IsNot Nothing AndAlso DeviceSubkey IsNot Nothing Then
                 For ii = 0 To DeviceSubkey.SubKeyCount - 1
                     For i = 0 To PortSubkey.ValueCount - 1
                         ' A port is offered only if it is both present now and recorded for the
@@ -54,6 +57,9 @@ Module modRegistry
         Catch ex As Exception
             prError_Information()
             prError_Message("modRegistry - prRegistryCheck", ex.Message & ex.StackTrace)
+        Finally
+            If PortSubkey IsNot Nothing Then PortSubkey.Close()
+            If DeviceSubkey IsNot Nothing Then DeviceSubkey.Close()
         End Try
     End Sub
 
