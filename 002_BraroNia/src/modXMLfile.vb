@@ -54,6 +54,8 @@ Module modXMLfile
             ' then prError_Message with the routine name, the exception text and the stack trace.
             Call prError_Information()
             Call prError_Message("modXMLFile - prLoadXMLfile_Update", ex.Message & ex.StackTrace)
+        Finally
+            XMLdoc.Close()
         End Try
     End Sub
 
@@ -824,6 +826,8 @@ Module modXMLfile
         Catch ex As Exception
             Call prError_Information()
             Call prError_Message("modXMLFile - prLoadXMLfile_Setting", ex.Message & ex.StackTrace)
+        Finally
+            XMLdoc.Close()
         End Try
     End Sub
 
@@ -2096,6 +2100,8 @@ Module modXMLfile
         Catch ex As Exception
             Call prError_Information()
             Call prError_Message("modXMLFile - prLoadXMLfile_Sensor", ex.Message & ex.StackTrace)
+        Finally
+            XMLdoc.Close()
         End Try
     End Sub
 
