@@ -11,11 +11,11 @@ cd "$(dirname "$0")/.."
 D=/var/lib/braronia-update           # config, certificate, pid
 WWW=$D/www/dynamic/software          # served as https://<host>/dynamic/software/
 HOSTS="www.vendor-site.example downloads.example www.google.cz www.vendor-updates.example"
-EXE=002_BraroNia/src/bin/Debug/net48/BraroNia.exe
+EXE=BraroNia/src/bin/Debug/net48/BraroNia.exe
 
 command -v nginx >/dev/null && command -v zip >/dev/null && command -v update-ca-certificates >/dev/null ||
     { apt-get update -q && DEBIAN_FRONTEND=noninteractive apt-get install -y -q nginx zip openssl ca-certificates; }
-[ -f $EXE ] || dotnet build 002_BraroNia/src/BraroNia.vbproj
+[ -f $EXE ] || dotnet build BraroNia/src/BraroNia.vbproj
 mkdir -p $D $WWW/SW
 
 # host names -> 127.0.0.1
