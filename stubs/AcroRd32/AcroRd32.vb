@@ -1,5 +1,5 @@
 ' Stand-in for Acrobat Reader (AcroRd32.exe), which BraroNia's HELP starts with the manual and its
-' open parameters (frmMain.4.vb, mnuMenu_Help_Click): /A "zoom=Z&page=P=OpenActions" /n "FILE".
+' open parameters (frmMain.Menu.vb, mnuMenu_Help_Click): /A "zoom=Z&page=P=OpenActions" /n "FILE".
 ' It reports the file it opens (from its current folder, as BraroNia's), the page and the zoom, and
 ' whether the file exists, appends the report as a line to AcroRd32.log beside itself and prints it.
 Imports System.IO

@@ -1,7 +1,8 @@
 ' Stand-in for the FG320 generator (the USB serial device BraroNia drives), for use without the
 ' hardware. socat makes a pseudo-terminal pair: BraroNia opens the app port, registered where
 ' modRegistry.vb looks for it, and this program answers on the device side each "\n"-terminated
-' command the way BraroNia reads it (modProcFunc.28.vb, .29.vb, .7.vb), keeping what it was sent.
+' command the way BraroNia reads it (modProcFunc.InputsHardwareRead.vb,
+' .HardwareCommandsSignalInfo.vb, .SoftwareFunctionsFirmware.vb), keeping what it was sent.
 ' Usage: mono FG320.exe [app port, default /tmp/ttyFG320] [log file, default /tmp/fg320.log]
 ' BraroNia itself runs with LD_PRELOAD=ptyserial.so (see ptyserial.c), since a pty has no DTR/RTS.
 Imports System.Collections.Generic
@@ -148,7 +149,7 @@ Module modFG320
                     Call prReply(strLine.Trim())
                 Case "FW"
                     ' "FW <n>": acknowledged, then n raw bytes of firmware, then two lines, the
-                    ' second "<n> FW" (modProcFunc.7.vb). "FW" alone is only acknowledged.
+                    ' second "<n> FW" (modProcFunc.SoftwareFunctionsFirmware.vb). "FW" alone is only acknowledged.
                     Dim iSize As Integer = If(arrField.Length > 1, Integer.Parse(arrField(1), ci), 0)
                     Call prReply("FW " & iSize)
                     If iSize > 0 Then

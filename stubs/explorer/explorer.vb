@@ -1,5 +1,5 @@
 ' Stand-in for the Windows file browser (explorer.exe), which BraroNia starts with a folder
-' (modProcFunc.27.vb, prConfiguration_FolderOpen). It reports the folder and the names of its files,
+' (modProcFunc.Calculations.vb, prConfiguration_FolderOpen). It reports the folder and the names of its files,
 ' appends the report as a line to explorer.log beside itself and prints it.
 ' Usage: mono explorer.exe FOLDER
 Imports System.IO
