@@ -62,11 +62,11 @@ Partial Module modProcFunc
             'Convert Peak Value
             Select Case tValue 'Input Value Type
                 ' An index outside 0 to 2 leaves vValuePeak at 0, and every output is then zero.
-                Case 0 ' Peak to Peak
+                Case 0 ' RMS
                     vValuePeak = tValueInput * 1.414F
                 Case 1 ' Peak
                     vValuePeak = tValueInput
-                Case 2 ' RMS
+                Case 2 ' Peak to Peak
                     vValuePeak = tValueInput / 2
             End Select
             Select Case tUnit 'Input Value Unit
