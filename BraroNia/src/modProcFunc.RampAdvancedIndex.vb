@@ -172,7 +172,8 @@ Partial Module modProcFunc
 
                 ' The info texts are set only after all slot numbers are written, because they are
                 ' derived by reading the slot text back as UInt16. Every slot converted here must
-                ' therefore hold digits, so empty slots are skipped. Slot 1 shows step 1 only in the short and start windows.
+                ' therefore hold digits, so empty slots are skipped. Slot 1 shows step 1 only in the
+                ' short and start windows.
                 If CType(lblModeSignal_RampStep(1, 1).Text, UInt16) = 1 Then lblModeSignal_RampStepInfo(1, 1).Text = resLanguageResource.RampSetup_Position_First
                 ' The last slot shows the final step only in the end window, or in the short
                 ' branch when sStepTotal equals iRampConfiguration_Step_MaxVisible.
