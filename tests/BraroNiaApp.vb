@@ -8,17 +8,20 @@ Imports System.Windows.Forms
 ''' check, frmMain_Load) on an STA thread, and runs the tests' steps on that UI thread.
 ''' </summary>
 Public Class BraroNiaApp
+    Implements IDisposable
     Public ReadOnly Form As BraroNia.frmMain
+    Private ReadOnly tProgram As Thread
     ''' <summary>The generator's stand-in: up before the program, whose registry scan reads it once.</summary>
     Public ReadOnly Device As New FG320Device
     ''' <summary>The sensor list's Active column as the start shows it, before a test rebuilds the list.</summary>
     Public ReadOnly SensorActiveAtStart As String()
 
     Public Sub New()
-        Dim t As New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
-        t.SetApartmentState(ApartmentState.STA)
-        t.IsBackground = True
-        t.Start()
+        BraroNia.My.Settings.Reset()                                                     'not the settings a former run saved on exit
+        tProgram = New Thread(Sub() GetType(BraroNia.frmMain).Assembly.EntryPoint.Invoke(Nothing, New Object() {New String() {}}))
+        tProgram.SetApartmentState(ApartmentState.STA)
+        tProgram.IsBackground = True
+        tProgram.Start()
         Dim sw As Stopwatch = Stopwatch.StartNew()
         Do While Form Is Nothing And sw.Elapsed.TotalSeconds < 120
             Thread.Sleep(200)
@@ -72,6 +75,15 @@ Public Class BraroNiaApp
                       Return s
                   End Function)
     End Function
+
+    ''' <summary>
+    ''' Closes the program at the end of the run, as its user would, so the runner's exit does not
+    ''' abort its thread in the middle of a paint.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.BeginInvoke(New Action(Sub() Form.Close()))
+        tProgram.Join(10000)
+    End Sub
 
     Public ReadOnly Property AppDir As String
         Get
