@@ -218,6 +218,7 @@ Partial Module modProcFunc
                 prLogging(fnDT() & " " & "- hardware (FG320) - SN: " & txtHardware_SerialNumber & " ... FW: " & txtHardware_Firmware)
             End If
 
+            prSWFunction_Enable()
             prSWFunction_Disable()
 
             ' The placeholder stays in place when the device does not support reading the default
