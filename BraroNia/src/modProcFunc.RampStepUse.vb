@@ -265,7 +265,7 @@ Partial Module modProcFunc
                     ' NumericUpDown.Value raises ArgumentOutOfRangeException outside Minimum to
                     ' Maximum, so the stored value is compared against those limits first. An
                     ' out-of-range step only shows the message and leaves the control as it was.
-                    If CDec(arrRampConfiguration(iStepPosition).sSignalDCDCOffset) >= numModeSignalDC_DCOffset.Minimum And CDec(arrRampConfiguration(iStepPosition).sSignalDCDCOffset) <= numModeSignalDC_DCOffset.Maximum Then
+                    If fnRampValueInRange(numModeSignalDC_DCOffset, arrRampConfiguration(iStepPosition).sSignalDCDCOffset) Then
                         numModeSignalDC_DCOffset.Value = CDec(arrRampConfiguration(iStepPosition).sSignalDCDCOffset)
                         'Procedure - send values
                         frmMain.prValuesSend()
@@ -282,9 +282,9 @@ Partial Module modProcFunc
                 If arrRampConfiguration(iStepPosition).sSpeedActive = True Then
                     ' All three values are range-checked before any of them is assigned, so the
                     ' step is applied either fully or not at all.
-                    If CDec(arrRampConfiguration(iStepPosition).sSpeedFrequency) >= numModeSpeed_Frequency.Minimum And CDec(arrRampConfiguration(iStepPosition).sSpeedFrequency) <= numModeSpeed_Frequency.Maximum _
-                        And CDec(arrRampConfiguration(iStepPosition).sSpeedSpeed) >= numModeSpeed_Speed.Minimum And CDec(arrRampConfiguration(iStepPosition).sSpeedSpeed) <= numModeSpeed_Speed.Maximum _
-                        And CDec(arrRampConfiguration(iStepPosition).sSpeedTeeth) >= numModeSpeed_Teeth.Minimum And CDec(arrRampConfiguration(iStepPosition).sSpeedTeeth) <= numModeSpeed_Teeth.Maximum Then
+                    If fnRampValueInRange(numModeSpeed_Frequency, arrRampConfiguration(iStepPosition).sSpeedFrequency) _
+                        And fnRampValueInRange(numModeSpeed_Speed, arrRampConfiguration(iStepPosition).sSpeedSpeed) _
+                        And fnRampValueInRange(numModeSpeed_Teeth, arrRampConfiguration(iStepPosition).sSpeedTeeth) Then
                         numModeSpeed_Frequency.Value = CDec(arrRampConfiguration(iStepPosition).sSpeedFrequency)
                         numModeSpeed_Speed.Value = CDec(arrRampConfiguration(iStepPosition).sSpeedSpeed)
                         numModeSpeed_Teeth.Value = CDec(arrRampConfiguration(iStepPosition).sSpeedTeeth)
@@ -303,7 +303,7 @@ Partial Module modProcFunc
                 If arrRampConfiguration(iStepPosition).sCurrentDCActive = True Then
                     ' Same rule as SIGNAL_DC: check against the control limits first, then assign,
                     ' then send.
-                    If CDec(arrRampConfiguration(iStepPosition).sCurrentDCCurrent) >= numModeCurrentDC_Current.Minimum And CDec(arrRampConfiguration(iStepPosition).sCurrentDCCurrent) <= numModeCurrentDC_Current.Maximum Then
+                    If fnRampValueInRange(numModeCurrentDC_Current, arrRampConfiguration(iStepPosition).sCurrentDCCurrent) Then
                         numModeCurrentDC_Current.Value = CDec(arrRampConfiguration(iStepPosition).sCurrentDCCurrent)
                         'Procedure - send values
                         frmMain.prValuesSend()
