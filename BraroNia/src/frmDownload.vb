@@ -37,9 +37,10 @@ Public Class frmDownload
             lblDownloadUpdateProgress_Value.Text = ""
 
             'Update Detection - Update all the new version, any Administrator Mode and Special H/W Function detection
-            If (fnCompareVersion(strUpdateVersion, Application.ProductVersion) > 0) Or _
-               (blnAdministratorMode = True And fnCompareVersion(strUpdateVersion, Application.ProductVersion) >= 0) Or _
-               (blnHardware_SpecialFunction = True And fnCompareVersion(strUpdateVersion, Application.ProductVersion) >= 0) Then
+            Dim iVersionCompare As Integer = fnCompareVersion(strUpdateVersion, Application.ProductVersion)
+            If (iVersionCompare > 0) Or _
+               (blnAdministratorMode = True And iVersionCompare >= 0) Or _
+               (blnHardware_SpecialFunction = True And iVersionCompare >= 0) Then
                 'Options on
                 gboxDownloadOption.Enabled = True
                 btnDownloadOK.Enabled = True
