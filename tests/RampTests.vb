@@ -94,6 +94,17 @@ Public Class RampTests
             app.Device.Mark()
             app.Form.BeginInvoke(Sub() btnRampConfiguration_StepUse.PerformClick())
             Assert.StartsWith("SI 1300 ", app.Device.Command("SI"))
+            app.Ui(Sub()
+                       app.Form.tabHardwareMode.SelectedTab = app.Form.tabHardwareMode_Speed
+                       numRampConfiguration_StepTotal.Value = 10
+                       trackbarRampConfiguration_Position.Value = 10                     'the speed ramp's step 10
+                       btnModeSpeed_RampStep(Enumerable.Range(1, 5).First(Function(i) lblModeSpeed_RampStep(i, 1).Text = "10"), 1).PerformClick()
+                       app.Form.tabHardwareMode.SelectedTab = app.Form.tabHardwareMode_Signal
+                       numRampConfiguration_StepTotal.Value = 10
+                       btnRampConfiguration_StepDelete.PerformClick()                     'the signal ramp's last step is 10
+                   End Sub)
+            IO.File.WriteAllText("/tmp/p2.txt", app.Ui(Function() txtHardwareMode & " total " & iRampConfiguration.sStepTotal & " pos " & iRampConfiguration.sStepPosition & " sp10 " & arrRampConfiguration(10).sSpeedActive & " sp11 " & arrRampConfiguration(11).sSpeedActive & " del " & btnRampConfiguration_StepDelete.CanSelect))
+            Assert.True(app.Ui(Function() arrRampConfiguration(10).sSpeedActive))         'and the speed ramp keeps its step 10
         Finally
             app.Ui(Sub()
                        rbtnRampConfiguration_Mode_Basic.PerformClick()

@@ -153,9 +153,8 @@ Partial Module modProcFunc
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSignalKeyLevelHigh = 0
                 arrRampConfiguration(iRampConfiguration.sStepTotal).sSignalKeyLevelLow = 0
 
-                ' After its fields are zeroed, the whole last element is also replaced with
-                ' Nothing.
-                arrRampConfiguration(iRampConfiguration.sStepTotal) = Nothing
+                ' Its Active flag is cleared too. The other modes' fields in this element stay.
+                arrRampConfiguration(iRampConfiguration.sStepTotal).sSignalActive = False
 
                 ' The list is redrawn before sStepTotal is lowered, so the button checks in
                 ' ShowData still see the old total.
