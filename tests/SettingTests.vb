@@ -65,6 +65,7 @@ Public Class SettingTests
                    blnInicialization = False
                End Sub)
         Assert.Equal({"3", "SQUARE"}, app.Ui(Function() {numModeCurrent_Order.Value.ToString, cboxModeCurrent_SignalShape.Text}))
+        Assert.Equal(app.Ui(Function() rbtnRampConfiguration_Mode_Cycle.Checked), app.Ui(Function() blnRampCycle))   'the ramp runs as its buttons show
         app.Ui(Sub() numModeCurrent_Order.Value = dOld)
         app.Ui(Sub() cboxModeCurrent_SignalShape.Text = "SINE")
         app.Ui(Sub() app.Form.mnuMenu_Setting_DefaultSettingSW.PerformClick())

@@ -92,7 +92,7 @@ Partial Module modProcFunc
                 blnRampAdvanced = .cnstRampConfiguration_Mode_Basic
                 blnRampAdvanced = .cnstRampConfiguration_Mode_Advanced
                 blnRampCycle = .cnstRampConfiguration_Mode_Cycle
-                blnRampCycle = .cnstRampConfiguration_Mode_NormalReverse
+                blnRampCycle = Not CBool(.cnstRampConfiguration_Mode_NormalReverse)
                 ' The ramp time step is set straight on its control, and no working variable is
                 ' assigned here.
                 numRampConfiguration_TimeStep.Value = .cnstRampConfiguration_TimeStep_Setting
