@@ -130,7 +130,11 @@ Public Class AdministrationTests
         Dim sFile As String = Path.Combine(Path.GetTempPath(), sName)
         File.WriteAllBytes(sFile, Enumerable.Range(0, 300).Select(Function(i) CByte(i Mod 256)).ToArray())
         File.Delete(Path.Combine(sVendor, "Firmware", sName))
-        app.Ui(Sub() prFTP_UploadFile(BraroNia.My.MySettings.Default.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", Path.GetTempPath(), sName, "/data/_software/FW", sName))
+        app.Ui(Sub() prFTP_UploadFile(BraroNia.My.MySettings.Default.cnstFTPConnection_Host, 990, BraroNia.My.MySettings.Default.cnstFTPConnection_Credentials_UserName, BraroNia.My.MySettings.Default.cnstFTPConnection_Credentials_Password, Path.GetTempPath(), sName, "/data/_software/FW", sName))
+        Dim sExe As String = Text.Encoding.GetEncoding(28591).GetString(File.ReadAllBytes(GetType(BraroNia.frmMain).Assembly.Location))
+        Dim sPassword As String = BraroNia.My.MySettings.Default.cnstFTPConnection_Credentials_Password
+        Assert.DoesNotContain(sPassword, sExe)                                           'the account is the setting's, not in the program file
+        Assert.DoesNotContain(String.Join(vbNullChar, sPassword.ToCharArray()), sExe)
         app.Connect()
         Dim f As frmAdministration = fnAdministration("FIRMWARE")
         Try

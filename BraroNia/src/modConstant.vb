@@ -71,8 +71,8 @@ Module modConstant
     ''' implicit, not explicit, TLS.
     ''' </summary>
     Public Const cnstFTPConnection_Port As Integer = 990
-    Public Const cnstFTPConnection_Credentials_UserName As String = "FTP_USERNAME_PLACEHOLDER"
-    Public Const cnstFTPConnection_Credentials_Password As String = "FTP_PASSWORD_PLACEHOLDER"
+    ' The FTP user name and password are the application settings cnstFTPConnection_Credentials_*
+    ' (BraroNia.exe.config), kept out of the program file.
     Public Const cnstFTPConnection_Folder As String = "/data/_software"
     Public Const cnstFTPConnection_Folder_SW As String = "SW" 'Software (BraroNia)
     Public Const cnstFTPConnection_Folder_FW As String = "FW" 'Hardware (FG320)

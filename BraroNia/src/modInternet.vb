@@ -133,7 +133,7 @@ Module modInternet
             'file - xml local
             If My.Computer.FileSystem.FileExists(strDownload_Folder & "\version.xml") Then
                 'FTP upload - file
-                prFTP_UploadFile(My.Settings.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", strDownload_Folder, "version.xml", "/data/_software/SW", "version.xml")
+                prFTP_UploadFile(My.Settings.cnstFTPConnection_Host, 990, My.Settings.cnstFTPConnection_Credentials_UserName, My.Settings.cnstFTPConnection_Credentials_Password, strDownload_Folder, "version.xml", "/data/_software/SW", "version.xml")
                 'logging - write
                 If strLanguage = "EN" Then prLogging(fnDT() & " - XML file - update - upload FTP")
                 If strLanguage = "CZ" Then prLogging(fnDT() & " - XML soubor - aktualizace - FTP")
@@ -241,8 +241,8 @@ Module modInternet
                 .Protocol = WinSCP.Protocol.Ftp
                 .HostName = My.Settings.cnstFTPConnection_Host
                 .PortNumber = 990
-                .UserName = "ftp_user"
-                .Password = "FTP_PASSWORD_PLACEHOLDER"
+                .UserName = My.Settings.cnstFTPConnection_Credentials_UserName
+                .Password = My.Settings.cnstFTPConnection_Credentials_Password
                 .FtpMode = WinSCP.FtpMode.Passive
                 .FtpSecure = WinSCP.FtpSecure.Implicit
             End With
@@ -321,7 +321,7 @@ Module modInternet
             strDownload_FileName = lvitem_selected.SubItems(1).Text
 
             'FTP - download - file
-            prFTP_DownloadFile(My.Settings.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", "/data/_software/FW", strDownload_FileName, strDownload_Folder & "\Firmware", strDownload_FileName)
+            prFTP_DownloadFile(My.Settings.cnstFTPConnection_Host, 990, My.Settings.cnstFTPConnection_Credentials_UserName, My.Settings.cnstFTPConnection_Credentials_Password, "/data/_software/FW", strDownload_FileName, strDownload_Folder & "\Firmware", strDownload_FileName)
 
             'file - download - confirm
             If My.Computer.FileSystem.FileExists(strDownload_Folder & "\Firmware\" & strDownload_FileName) Then
@@ -1081,7 +1081,7 @@ Module modInternet
             strTime_Log_File = Format(DateTime.Now, "HHmmss")
 
             'FTP upload - file
-            prFTP_UploadFile(My.Settings.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", cnstApplicationPath & "\Log", "error.log", "/data/_software", "error.log")
+            prFTP_UploadFile(My.Settings.cnstFTPConnection_Host, 990, My.Settings.cnstFTPConnection_Credentials_UserName, My.Settings.cnstFTPConnection_Credentials_Password, cnstApplicationPath & "\Log", "error.log", "/data/_software", "error.log")
         Catch ex As Exception
             'procedure - error - information definition
             prError_Information()
@@ -1123,7 +1123,7 @@ Module modInternet
 
                 Else
                     'file - version.xml - download - FTP
-                    prFTP_DownloadFile(My.Settings.cnstFTPConnection_Host, 990, "ftp_user", "FTP_PASSWORD_PLACEHOLDER", "/data/_software/SW", "version.xml", strDownload_Folder, "version.xml")
+                    prFTP_DownloadFile(My.Settings.cnstFTPConnection_Host, 990, My.Settings.cnstFTPConnection_Credentials_UserName, My.Settings.cnstFTPConnection_Credentials_Password, "/data/_software/SW", "version.xml", strDownload_Folder, "version.xml")
 
                 End If
 

@@ -3506,6 +3506,22 @@ Namespace My
                 Return CType(Me("cnstFTPConnection_Host"),String)
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property cnstFTPConnection_Credentials_UserName() As String
+            Get
+                Return CType(Me("cnstFTPConnection_Credentials_UserName"),String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("")>  _
+        Public ReadOnly Property cnstFTPConnection_Credentials_Password() As String
+            Get
+                Return CType(Me("cnstFTPConnection_Credentials_Password"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
