@@ -103,7 +103,6 @@ Public Class RampTests
                        numRampConfiguration_StepTotal.Value = 10
                        btnRampConfiguration_StepDelete.PerformClick()                     'the signal ramp's last step is 10
                    End Sub)
-            IO.File.WriteAllText("/tmp/p2.txt", app.Ui(Function() txtHardwareMode & " total " & iRampConfiguration.sStepTotal & " pos " & iRampConfiguration.sStepPosition & " sp10 " & arrRampConfiguration(10).sSpeedActive & " sp11 " & arrRampConfiguration(11).sSpeedActive & " del " & btnRampConfiguration_StepDelete.CanSelect))
             Assert.True(app.Ui(Function() arrRampConfiguration(10).sSpeedActive))         'and the speed ramp keeps its step 10
         Finally
             app.Ui(Sub()
